@@ -1,0 +1,237 @@
+Public Class Tickets
+    Public GLB_TicketsTExt As String
+    Private TicketHystory As String
+    Private ValasztottJegy As Integer
+    Dim b(30, 4) As String
+    Private FelhasznalandoJegyek As Integer
+    Dim Jegyekszama As Integer
+    Dim Gepnev As String
+
+
+    Private Sub Tickets_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Gepnev = Form1.Txt_WinDevName.Text
+        ' The history lives only in this form instance; each open starts it with an "st" entry
+        ' holding the tickets as received.
+        TicketHystory = TicketHystory & Now() & "@" & Gepnev & "@st@" & GLB_TicketsTExt & "$"
+
+        JegyekBetolt()
+
+    End Sub
+
+    Sub JegyekBetolt()
+        ' ha a glb_ticketsText -ben van tartalom,
+        ' akkor be kell módosítani a beolvasott sztring alapján a gombokat, textboxot és adatokat
+        'az b tömbben tároljuk a mezőket és gombokat pl. 1;4
+
+        ' jegyelőzmény feltöltése ha van
+
+        If TicketHystory <> Nothing Then
+
+
+            ' JegyekBetolt runs again after each redeem, so the grid is cleared before the whole
+            ' history is added back.
+            Dgw1.Rows.Clear()
+            If TicketHystory.Contains("$") Then
+                Dim honapok() As String = TicketHystory.Split("$")
+                Dim napok() As String
+
+                For i As Integer = 0 To honapok.Length - 1
+                    If honapok(i).Contains("@") Then
+
+                        napok = honapok(i).Split("@")
+
+                        Dgw1.Rows.Add()
+                        ' Row index follows the split index, so it lines up only while every
+                        ' earlier piece holds "@". The trailing "$" leaves an empty last piece
+                        ' that is skipped.
+                        Dgw1.Rows(i).Cells(0).Value = napok(0)
+                        ' Each entry is time@device@type@tickets; the ticket text goes to Data and
+                        ' the type (st or mod) to Type.
+                        Dgw1.Rows(i).Cells(1).Value = napok(3)
+                        Dgw1.Rows(i).Cells(2).Value = napok(1)
+                        Dgw1.Rows(i).Cells(3).Value = napok(2)
+
+                    End If
+                Next
+            End If
+
+
+        End If
+
+        ' Jegygombok, szöveg törlése
+
+        Btn_Ticket1.Visible = False
+        Btn_Ticket2.Visible = False
+        Btn_Ticket3.Visible = False
+        Btn_Ticket4.Visible = False
+        Btn_Ticket1.BackColor = Color.LightGray
+        Btn_Ticket2.BackColor = Color.LightGray
+        Btn_Ticket3.BackColor = Color.LightGray
+        Btn_Ticket4.BackColor = Color.LightGray
+        Jegyekszama = 0
+        TextBox1.Text = GLB_TicketsTExt
+        Grp_Felhasznal.Visible = False
+
+        ' ha van tikett
+        If GLB_TicketsTExt <> Nothing Then
+            ' sztringekre vágni | szerint
+            If GLB_TicketsTExt.Contains("|") Then
+                ' Each entry must end with "|". The empty piece after the last "|" makes m end
+                ' equal to the entry count, e.g. "A;3|B;2|" splits into 3 pieces and leaves
+                ' Jegyekszama at 2.
+                Dim jegyek() As String = GLB_TicketsTExt.Split("|")
+                ' sztrirngeket | rel daraboljuk és pontosvesszővel a típus és mennyiség
+
+                For m As Integer = 0 To jegyek.Length - 1
+
+                    If jegyek(m).Contains(";") Then
+                        Dim Reszek() As String = jegyek(m).Split(";")
+                        ' Rows start at 1 so row N matches Btn_TicketN and ValasztottJegy; row 0
+                        ' is not read back.
+                        b(m + 1, 0) = m
+                        b(m + 1, 1) = Reszek(0)
+                        b(m + 1, 2) = Reszek(1)
+                    End If
+                    Jegyekszama = m
+                Next
+            End If
+
+
+            FelhasznalandoJegyek = 0
+            Btn_Felhasznal.Enabled = False
+            Lbl_felhasznalandoJegy.Text = FelhasznalandoJegyek
+            ' Only the first four entries get a button.
+            If Jegyekszama > 0 Then
+                Btn_Ticket1.Visible = True
+                Btn_Ticket1.Text = b(1, 1) & ": " & b(1, 2) & "db"
+
+            End If
+            If Jegyekszama > 1 Then
+                Btn_Ticket2.Visible = True
+                Btn_Ticket2.Text = b(2, 1) & ": " & b(2, 2) & "db"
+            End If
+            If Jegyekszama > 2 Then
+                Btn_Ticket3.Visible = True
+                Btn_Ticket3.Text = b(3, 1) & ": " & b(3, 2) & "db"
+            End If
+            If Jegyekszama > 3 Then
+                Btn_Ticket4.Visible = True
+                Btn_Ticket4.Text = b(4, 1) & ": " & b(4, 2) & "db"
+            End If
+        End If
+
+    End Sub
+
+    Private Sub Btn_Ticket1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_Ticket1.Click
+        ValasztottJegy = 1
+        Lbl_valasztottJegy.Text = b(1, 1)
+        Lbl_elerhetoJegy.Text = b(1, 2)
+        Grp_Felhasznal.Visible = True
+        Btn_Ticket1.BackColor = Color.LightGreen
+        Btn_Ticket2.BackColor = Color.LightGray
+        Btn_Ticket3.BackColor = Color.LightGray
+        Btn_Ticket4.BackColor = Color.LightGray
+    End Sub
+
+    Private Sub Btn_Ticket2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_Ticket2.Click
+        ValasztottJegy = 2
+        Lbl_valasztottJegy.Text = b(2, 1)
+        Lbl_elerhetoJegy.Text = b(2, 2)
+        Grp_Felhasznal.Visible = True
+        Btn_Ticket2.BackColor = Color.LightGreen
+        Btn_Ticket1.BackColor = Color.LightGray
+        Btn_Ticket3.BackColor = Color.LightGray
+        Btn_Ticket4.BackColor = Color.LightGray
+    End Sub
+
+    Private Sub Btn_Ticket3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_Ticket3.Click
+        ValasztottJegy = 3
+        Lbl_valasztottJegy.Text = b(3, 1)
+        Lbl_elerhetoJegy.Text = b(3, 2)
+        Grp_Felhasznal.Visible = True
+        Btn_Ticket3.BackColor = Color.LightGreen
+        Btn_Ticket2.BackColor = Color.LightGray
+        Btn_Ticket1.BackColor = Color.LightGray
+        Btn_Ticket4.BackColor = Color.LightGray
+    End Sub
+
+    Private Sub Btn_Ticket4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_Ticket4.Click
+        ValasztottJegy = 4
+        Lbl_valasztottJegy.Text = b(4, 1)
+        Lbl_elerhetoJegy.Text = b(4, 2)
+        Grp_Felhasznal.Visible = True
+        Btn_Ticket4.BackColor = Color.LightGreen
+        Btn_Ticket2.BackColor = Color.LightGray
+        Btn_Ticket3.BackColor = Color.LightGray
+        Btn_Ticket1.BackColor = Color.LightGray
+    End Sub
+
+    Private Sub Btn_fel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_fel.Click
+        ' fel tikett
+        'az egész nap alatt rendelkezésre álló jegyek darabszámáig
+        Dim max_tickets As Integer = Lbl_elerhetoJegy.Text
+        ' The chosen count never goes above the available count shown.
+        If max_tickets > FelhasznalandoJegyek Then
+            FelhasznalandoJegyek = FelhasznalandoJegyek + 1
+        End If
+        Lbl_felhasznalandoJegy.Text = FelhasznalandoJegyek
+        If FelhasznalandoJegyek > 0 Then
+            Btn_Felhasznal.Enabled = True
+        Else
+            Btn_Felhasznal.Enabled = False
+        End If
+
+    End Sub
+
+    Private Sub Btn_Le_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_Le.Click
+        'le tikett
+        'ha léteznek jegyek
+        If FelhasznalandoJegyek > 0 Then
+            FelhasznalandoJegyek = FelhasznalandoJegyek - 1
+        End If
+        Lbl_felhasznalandoJegy.Text = FelhasznalandoJegyek
+        If FelhasznalandoJegyek > 0 Then
+            Btn_Felhasznal.Enabled = True
+        Else
+            Btn_Felhasznal.Enabled = False
+        End If
+    End Sub
+
+    Private Sub Btn_Felhasznal_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_Felhasznal.Click
+        ' ha van felhasználandó jegy akkkor csökkenünk kell a sztring és a b tömb alapján
+        If FelhasznalandoJegyek > 0 Then
+            ' The available count is read back from the label set by the ticket button click, not
+            ' from b.
+            Dim mutat As Integer = Lbl_elerhetoJegy.Text
+            ' For example 5 available and 3 chosen stores 2 for the selected type.
+            Dim uj_ertek As Integer = mutat - FelhasznalandoJegyek
+
+            b(ValasztottJegy, 2) = uj_ertek
+
+            TextBox1.Text = ""
+            ' Rebuilds every entry in order with a trailing "|", so the next JegyekBetolt counts
+            ' the same number of entries.
+            For i As Integer = 1 To Jegyekszama
+                TextBox1.Text = TextBox1.Text & b(i, 1) & ";" & b(i, 2) & "|"
+                ' Only the value after the last pass, the full rebuilt string, is what gets logged
+                ' and sent.
+                GLB_TicketsTExt = TextBox1.Text
+
+            Next
+            ' itt kell az új tikett sztringet elkészíteni
+            ' az eredeti szöveget alakítjuk a beolvasott paraméterek aszerint, hogy változtak az értékek
+            TicketHystory = TicketHystory & Now() & "@" & Gepnev & "@mod@" & GLB_TicketsTExt & "$"
+
+            Grp_Felhasznal.Visible = False
+
+            'Transmitting Ticket Change
+            QRPrint.Glb_UpdValue4 = GLB_TicketsTExt
+            QRPrint.Glb_UpdValue4_sending = 1
+            QRPrint.glb_QRCode = QRPrint.Glb_QRforDevice
+
+            ' Reloading redraws the buttons with the new counts and resets the chosen count to 0.
+            JegyekBetolt()
+
+        End If
+    End Sub
+End Class
