@@ -53,6 +53,7 @@ Public Class Devices
     End Sub
 
     Private Sub Devices_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        Text_devices.Text = GLB_DevicesTExt
         QRPrint.glb_olvTiltasEszkozBeolvMiatt = 1
         QRPrint.Tmr_olvTiltEng.Enabled = False
         ' Turning the timer off and on restarts its interval.

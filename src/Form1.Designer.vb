@@ -1,5 +1,22 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class Form1
     Inherits System.Windows.Forms.Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()>
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            ' Runs in Finally so the base form is disposed even if components.Dispose throws.
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
 
     'NOTE: The following procedure is required by the Windows Form Designer
     'It can be modified using the Windows Form Designer.  
@@ -1485,4 +1502,135 @@ Partial Class Form1
         Me.ResumeLayout(False)
 
     End Sub
+    Friend WithEvents Button3 As System.Windows.Forms.Button
+    Friend WithEvents PrintPreviewDialog1 As System.Windows.Forms.PrintPreviewDialog
+    Friend WithEvents Txt_log As System.Windows.Forms.TextBox
+    Friend WithEvents TabControl1 As System.Windows.Forms.TabControl
+    Friend WithEvents TabPage1 As System.Windows.Forms.TabPage
+    Friend WithEvents TabPage2 As System.Windows.Forms.TabPage
+    Friend WithEvents TabPage3 As System.Windows.Forms.TabPage
+    Friend WithEvents Btn_setSave As System.Windows.Forms.Button
+    Friend WithEvents Btn_SettingReset As System.Windows.Forms.Button
+    Friend WithEvents Chk_printPreview As System.Windows.Forms.CheckBox
+    Friend WithEvents Btn_CamRead As System.Windows.Forms.Button
+    Friend WithEvents BackgroundWorker1 As System.ComponentModel.BackgroundWorker
+    Friend WithEvents Tmr_webcamRead As System.Windows.Forms.Timer
+    Friend WithEvents Lbl_version As System.Windows.Forms.Label
+    Friend WithEvents TabPage4 As System.Windows.Forms.TabPage
+    Friend WithEvents Cmb_mob_func1 As System.Windows.Forms.ComboBox
+    Friend WithEvents Txt_mob_link1 As System.Windows.Forms.TextBox
+    Friend WithEvents QrCodeImgControl1 As Gma.QrCodeNet.Encoding.Windows.Forms.QrCodeImgControl
+    Friend WithEvents Btn_mob_func1 As System.Windows.Forms.Button
+    Friend WithEvents Txt_mob_nev1 As System.Windows.Forms.TextBox
+    Friend WithEvents Btn_mob_Save As System.Windows.Forms.Button
+    Friend WithEvents Txt_mob_nev3 As System.Windows.Forms.TextBox
+    Friend WithEvents Btn_mob_func3 As System.Windows.Forms.Button
+    Friend WithEvents Cmb_mob_func3 As System.Windows.Forms.ComboBox
+    Friend WithEvents Txt_mob_link3 As System.Windows.Forms.TextBox
+    Friend WithEvents Txt_mob_nev2 As System.Windows.Forms.TextBox
+    Friend WithEvents Btn_mob_func2 As System.Windows.Forms.Button
+    Friend WithEvents Cmb_mob_func2 As System.Windows.Forms.ComboBox
+    Friend WithEvents Txt_mob_link2 As System.Windows.Forms.TextBox
+    Friend WithEvents Btn_mobFuncPrint As System.Windows.Forms.Button
+    Friend WithEvents Tmr_nyomtatatKesl As System.Windows.Forms.Timer
+    Friend WithEvents lbl_mobFuncSelNev As System.Windows.Forms.Label
+    Friend WithEvents Btn_KeyboardHookOFF As System.Windows.Forms.Button
+    Friend WithEvents Btn_KeyboardHookON As System.Windows.Forms.Button
+    Friend WithEvents Chk_A4BadgeWithTickets As System.Windows.Forms.CheckBox
+    Friend WithEvents Btn_TicketFolder As System.Windows.Forms.Button
+    Friend WithEvents Lbl_TicketFolder As System.Windows.Forms.Label
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents FolderBrowserDialog1 As System.Windows.Forms.FolderBrowserDialog
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents Txt_ConfID As System.Windows.Forms.TextBox
+    Friend WithEvents Btn_LoadQueriesList As System.Windows.Forms.Button
+    Friend WithEvents Cmb_ListOfQueries As System.Windows.Forms.ComboBox
+    Friend WithEvents Btn_StartQueriesFunc As System.Windows.Forms.Button
+    Friend WithEvents Btn_ReadFullParticipants As System.Windows.Forms.Button
+    Friend WithEvents Chk_Full_list_keret As System.Windows.Forms.CheckBox
+    Friend WithEvents Button4 As System.Windows.Forms.Button
+    Friend WithEvents TabPage5 As System.Windows.Forms.TabPage
+    Friend WithEvents Btn_Func8 As System.Windows.Forms.Button
+    Friend WithEvents Btn_Func7 As System.Windows.Forms.Button
+    Friend WithEvents Btn_Func6 As System.Windows.Forms.Button
+    Friend WithEvents Btn_Func5 As System.Windows.Forms.Button
+    Friend WithEvents Btn_Func4 As System.Windows.Forms.Button
+    Friend WithEvents Btn_Func3 As System.Windows.Forms.Button
+    Friend WithEvents Btn_Func2 As System.Windows.Forms.Button
+    Friend WithEvents Btn_Func1 As System.Windows.Forms.Button
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents Chk_FuncEn8 As System.Windows.Forms.CheckBox
+    Friend WithEvents Chk_FuncEn7 As System.Windows.Forms.CheckBox
+    Friend WithEvents Chk_FuncEn6 As System.Windows.Forms.CheckBox
+    Friend WithEvents Txt_FuncName8 As System.Windows.Forms.TextBox
+    Friend WithEvents Txt_FuncLink8 As System.Windows.Forms.TextBox
+    Friend WithEvents Txt_FuncName7 As System.Windows.Forms.TextBox
+    Friend WithEvents Txt_FuncLink7 As System.Windows.Forms.TextBox
+    Friend WithEvents Txt_FuncName6 As System.Windows.Forms.TextBox
+    Friend WithEvents Txt_FuncLink6 As System.Windows.Forms.TextBox
+    Friend WithEvents Chk_FuncEn5 As System.Windows.Forms.CheckBox
+    Friend WithEvents Chk_FuncEn4 As System.Windows.Forms.CheckBox
+    Friend WithEvents Chk_FuncEn3 As System.Windows.Forms.CheckBox
+    Friend WithEvents Chk_FuncEn2 As System.Windows.Forms.CheckBox
+    Friend WithEvents Chk_FuncEn1 As System.Windows.Forms.CheckBox
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Txt_FuncName5 As System.Windows.Forms.TextBox
+    Friend WithEvents Txt_FuncLink5 As System.Windows.Forms.TextBox
+    Friend WithEvents Txt_FuncName4 As System.Windows.Forms.TextBox
+    Friend WithEvents Txt_FuncLink4 As System.Windows.Forms.TextBox
+    Friend WithEvents Txt_FuncName3 As System.Windows.Forms.TextBox
+    Friend WithEvents Txt_FuncLink3 As System.Windows.Forms.TextBox
+    Friend WithEvents Txt_FuncName2 As System.Windows.Forms.TextBox
+    Friend WithEvents Txt_FuncLink2 As System.Windows.Forms.TextBox
+    Friend WithEvents Txt_FuncName1 As System.Windows.Forms.TextBox
+    Friend WithEvents Txt_FuncLink1 As System.Windows.Forms.TextBox
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents Chk_HostesView As System.Windows.Forms.CheckBox
+    Friend WithEvents Txt_WinDevID As System.Windows.Forms.TextBox
+    Friend WithEvents Label16 As System.Windows.Forms.Label
+    Friend WithEvents Button2 As System.Windows.Forms.Button
+    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents Txt_Webserver_Link As System.Windows.Forms.TextBox
+    Friend WithEvents Btn_LogRefresh As System.Windows.Forms.Button
+    Friend WithEvents Btn_Save_LogToWeb As System.Windows.Forms.Button
+    Friend WithEvents Btn_SendClientRequest As System.Windows.Forms.Button
+    Friend WithEvents Txt_PrintOutID_forFullList As System.Windows.Forms.TextBox
+    Friend WithEvents Label17 As System.Windows.Forms.Label
+    Friend WithEvents Chk_FullList_WriteExist As System.Windows.Forms.CheckBox
+    Friend WithEvents Grp_ScannerType As System.Windows.Forms.GroupBox
+    Friend WithEvents Rb_Scanner_Datalogic As System.Windows.Forms.RadioButton
+    Friend WithEvents Rb_Scanner_Honeywel As System.Windows.Forms.RadioButton
+    Friend WithEvents Button5 As System.Windows.Forms.Button
+    Friend WithEvents Chk_SpecialQR As System.Windows.Forms.CheckBox
+    Friend WithEvents Tmr_hookNewReadSafety As System.Windows.Forms.Timer
+    Friend WithEvents Tmr_hookNewReadSafety2 As System.Windows.Forms.Timer
+    Friend WithEvents Chk_StopBeforePrinting As System.Windows.Forms.CheckBox
+    Friend WithEvents Lbl_ConfShortName As System.Windows.Forms.Label
+    Friend WithEvents BackgroundWorker_Ping As System.ComponentModel.BackgroundWorker
+    Friend WithEvents Timer_pingMonitor As System.Windows.Forms.Timer
+    Friend WithEvents Lbl_PingMonitor As System.Windows.Forms.Label
+    Friend WithEvents Button6 As System.Windows.Forms.Button
+    Friend WithEvents Button7 As System.Windows.Forms.Button
+    Friend WithEvents Txt_WelcomeBoard_WelcomeFrom As System.Windows.Forms.TextBox
+    Friend WithEvents Txt_WelcomeBoard_ListFrom As System.Windows.Forms.TextBox
+    Friend WithEvents Label18 As System.Windows.Forms.Label
+    Friend WithEvents Txt_ConfPassw As System.Windows.Forms.TextBox
+    Friend WithEvents Chk_loggingDisp As CheckBox
+    Friend WithEvents Chk_logging As CheckBox
+    Friend WithEvents Chk_gyorsOlvasasBeleptetesnel As System.Windows.Forms.CheckBox
+    Friend WithEvents Button8 As System.Windows.Forms.Button
+    Friend WithEvents Label19 As System.Windows.Forms.Label
+    Friend WithEvents Txt_WinDevName As System.Windows.Forms.TextBox
+    Friend WithEvents Btn_Bck_colors As System.Windows.Forms.Button
+    Friend WithEvents ColorDialog1 As System.Windows.Forms.ColorDialog
 End Class

@@ -1711,9 +1711,9 @@ Public Class QRPrint
         Tmr_UjBeolvKesl.Enabled = True   'újra olvasás engedélyezése
     End Sub
 
-    Sub Logolas(input As String)
+    Sub Logolas(text As String)
         If Form1.Chk_logging.Checked Then
-            Form1.Pubglb_log = Form1.Pubglb_log & Environment.NewLine & Date.Now & " - " & input
+            Form1.Pubglb_log = Form1.Pubglb_log & Environment.NewLine & Date.Now & " - " & text
         End If
     End Sub
 
