@@ -36,6 +36,16 @@ Partial Public Class Form1
     Private GLB_PingUzenet As String
 
 
+    Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        If My.Settings.WinDevID = "" Then 'Első indításkor véletlen eszköz azonosító készül és megmarad
+            Dim veletlen(7) As Byte
+            RandomNumberGenerator.Create().GetBytes(veletlen)
+            My.Settings.WinDevID = BitConverter.ToString(veletlen).Replace("-", "")
+            My.Settings.Save()
+        End If
+        Txt_WinDevID.Text = My.Settings.WinDevID
+    End Sub
+
     Private Sub Btn_TicketFolder_Click(sender As Object, e As EventArgs) Handles Btn_TicketFolder.Click
         If FolderBrowserDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
             Lbl_TicketFolder.Text = FolderBrowserDialog1.SelectedPath
@@ -144,6 +154,7 @@ Partial Public Class Form1
                         'kitölti a comboboxot!!! Glibov változó lista benne szerepel!!!
                         QRPrint.Logolas("Lekérdezés lista betöltése...")
                         darab = 0
+                        ReDim Glb_Quieries_lists(result.Length - 2, 9)
                         If result.Length > 2 Then
                             ' Records are separated by "#", and the pieces before the first "#"
                             ' and after the last one are skipped. A row needs at least 12
@@ -192,6 +203,7 @@ Partial Public Class Form1
                                 ' The count is reset so that a reload replaces the earlier layouts
                                 ' instead of appending to them.
                                 Glb_Printouts_Konfigszam = 0
+                                ReDim Glb_PrintOuts_Tomb(result2.Length, 1)
                                 For j As Integer = 0 To result2.Length - 1
                                     If result2(j).Contains("|") Then
                                         PrintOutSTringek = result2(j).Split(Chr(124))
@@ -381,6 +393,7 @@ Partial Public Class Form1
                 ' This empties the query list too, so the list must be loaded again before a
                 ' configuration can be started.
                 Cmb_ListOfQueries.Items.Clear()
+                ReDim Glb_Full_ParticipantsList(result.Length, 14)
                 If result.Length > 2 Then
                     ' Records are "#"-separated and fields are ";"-separated. Record j lands in
                     ' row j - 1, and only columns 1 to 4 and 14 are filled, so a record needs at

@@ -1644,7 +1644,6 @@ Public Class QRPrint
 
             If Form1.GLB_Full_Partic_AktPrint <= Form1.GLB_Full_Partic_Szama Then
                 ev.HasMorePages = True
-                ev.Graphics.Dispose()
             Else
                 ev.HasMorePages = False
             End If
