@@ -228,6 +228,7 @@ Public Class Tickets
             QRPrint.Glb_UpdValue4 = GLB_TicketsTExt
             QRPrint.Glb_UpdValue4_sending = 1
             QRPrint.glb_QRCode = QRPrint.Glb_QRforDevice
+            QRPrint.VanQRkod()
 
             ' Reloading redraws the buttons with the new counts and resets the chosen count to 0.
             JegyekBetolt()
