@@ -2,7 +2,8 @@
 here=$(cd "$(dirname "${BASH_SOURCE[0]}")" && pwd)
 
 need=""
-for p in mono-complete libgdiplus xvfb xauth openssl ca-certificates-mono cups printer-driver-cups-pdf poppler-utils; do
+for p in mono-complete libgdiplus xvfb xauth openssl ca-certificates-mono cups printer-driver-cups-pdf poppler-utils \
+         libasound2 zbar-tools; do
     dpkg -s "$p" >/dev/null 2>&1 || need="$need $p"
 done
 if [ -n "$need" ]; then
@@ -62,3 +63,6 @@ if ! lpstat -r >/dev/null 2>&1 || lpstat -r 2>&1 | grep -q "not running"; then
 fi
 lpstat -p PDF >/dev/null 2>&1 || lpadmin -p PDF -E -v cups-pdf:/ -P /usr/share/ppd/cups-pdf/CUPS-PDF_opt.ppd
 lpstat -d 2>/dev/null | grep -q "PDF" || lpadmin -d PDF
+
+# The sound card's stand-in: ALSA's default device appends what is played to $FENVOVIA_SOUND.
+export ALSA_CONFIG_PATH="$here/stubs/alsa/asound.conf" FENVOVIA_SOUND="$state/sound.raw"
