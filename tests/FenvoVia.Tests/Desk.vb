@@ -6,8 +6,18 @@ Module Desk
     Function Open() As FenvoVia.Form1
         Stand.ResetData()
         Ui.Messages.Clear()
+        Ui.Previews.Clear()
         Ui.Answer = DialogResult.OK
+        For Each window In Application.OpenForms.Cast(Of Form).Where(Function(f) TypeOf f IsNot FenvoVia.Form1).ToList()
+            Dim reader = TryCast(window, FenvoVia.QRPrint)
+            If reader IsNot Nothing Then
+                ' Its timers still run after it closes, so it closes when it waits for a code.
+                Ui.WaitFor(Function() Not (reader.Tmr_UjBeolvKesl.Enabled Or reader.Tmr_nyomtatatKesl.Enabled Or reader.BackgroundWorker1.IsBusy))
+            End If
+            window.Close()
+        Next
         Dim main = MyProject.Forms.Form1
+        main.Enabled = True
         main.Show()
         main.Txt_Webserver_Link.Text = "https://checkin.example"
         main.Txt_ConfID.Text = "1"
@@ -16,8 +26,9 @@ Module Desk
         Return main
     End Function
 
-    ''' <summary>Brings the button's tab to the front and clicks the button.</summary>
+    ''' <summary>Brings the button's window and tab to the front and clicks the button, as the mouse does.</summary>
     Sub Click(button As Button)
+        button.FindForm().Activate()
         Dim parent = button.Parent
         While parent IsNot Nothing AndAlso TypeOf parent IsNot TabPage
             parent = parent.Parent
@@ -33,5 +44,25 @@ Module Desk
         main.Cmb_ListOfQueries.SelectedIndex = main.Cmb_ListOfQueries.Items.IndexOf(name)
         Click(main.Btn_StartQueriesFunc)
         Return MyProject.Forms.QRPrint
+    End Function
+End Module
+
+''' <summary>The QR reader as the guest and the desk see it.</summary>
+Module Scanner
+    ''' <summary>Waits until the reader waits for a code, then types it into the reader's box as a scanner does.</summary>
+    Sub Scan(reader As FenvoVia.QRPrint, code As String)
+        Assert.True(Ui.WaitFor(Function() reader.glb_folyamatID = 1 AndAlso Not reader.BackgroundWorker1.IsBusy AndAlso reader.TextBox1.Text = ""))
+        reader.TextBox1.Text = code
+    End Sub
+
+    ''' <summary>Waits until the reader's header and message show the texts.</summary>
+    Sub Shows(reader As FenvoVia.QRPrint, header As String, Optional message As String = "")
+        Assert.True(Ui.WaitFor(Function() reader.Lbl_QRPrint_msgHeader.Text = header AndAlso reader.Lbl_QRPrint_msg.Text.Contains(message)),
+                    reader.Lbl_QRPrint_msgHeader.Text & ": " & reader.Lbl_QRPrint_msg.Text)
+    End Sub
+
+    Function SoundBytes() As Long
+        Dim file As New IO.FileInfo(Environment.GetEnvironmentVariable("FENVOVIA_SOUND"))
+        Return If(file.Exists, file.Length, 0)
     End Function
 End Module

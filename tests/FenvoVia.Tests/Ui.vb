@@ -11,6 +11,8 @@ Module Ui
 
     ''' <summary>The texts of the message boxes shown since the last ClearMessages.</summary>
     Public ReadOnly Messages As New List(Of String)
+    ''' <summary>The print previews shown since the last ClearMessages; each is closed once seen.</summary>
+    Public ReadOnly Previews As New List(Of PrintPreviewDialog)
     ''' <summary>How the next message boxes are answered.</summary>
     Public Answer As DialogResult = DialogResult.OK
 
@@ -67,6 +69,9 @@ Module Ui
                 Dim text = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f)
                 Messages.Add(CStr(text))
                 f.DialogResult = Answer
+            ElseIf TypeOf f Is PrintPreviewDialog AndAlso f.Visible Then
+                Previews.Add(CType(f, PrintPreviewDialog))
+                f.Close()
             End If
         Next
     End Sub

@@ -32,7 +32,6 @@ Public Class WelcomeBoardTests
                    Assert.False(board.Visible)
                    Assert.True(reader.Visible)
                    Assert.Equal("QR Reader - Desk-1  -  Badge print", reader.Text)
-                   reader.Close()
                End Sub)
     End Sub
 End Class
