@@ -44,6 +44,113 @@ Partial Public Class Form1
             My.Settings.Save()
         End If
         Txt_WinDevID.Text = My.Settings.WinDevID
+
+        For Each mezo In BeallitasMezok().Concat(MobilMezok())
+            If TypeOf mezo Is CheckBox Then
+                CType(mezo, CheckBox).Checked = My.Settings(mezo.Name)
+            Else
+                mezo.Text = My.Settings(mezo.Name)
+            End If
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' The settings tab's inputs that the program reads; each is kept in the setting of its own name.
+    ''' </summary>
+    Private Function BeallitasMezok() As Control()
+        Return {Txt_ConfID, Txt_ConfPassw, Txt_Webserver_Link, Txt_WinDevName, Lbl_TicketFolder, Txt_PrintOutID_forFullList,
+                Chk_logging, Chk_loggingDisp, Chk_printPreview, Chk_HostesView, Chk_StopBeforePrinting, Chk_SpecialQR,
+                Chk_Full_list_keret, Chk_FullList_WriteExist}
+    End Function
+
+    ''' <summary>The Mobil tab's three rows: function, link and name.</summary>
+    Private Function MobilMezok() As Control()
+        Return {Cmb_mob_func1, Txt_mob_link1, Txt_mob_nev1, Cmb_mob_func2, Txt_mob_link2, Txt_mob_nev2, Cmb_mob_func3, Txt_mob_link3, Txt_mob_nev3}
+    End Function
+
+    Private Sub MezokMentese(mezok As Control())
+        For Each mezo In mezok
+            If TypeOf mezo Is CheckBox Then
+                My.Settings(mezo.Name) = CType(mezo, CheckBox).Checked
+            Else
+                My.Settings(mezo.Name) = mezo.Text
+            End If
+        Next
+        My.Settings.Save()
+    End Sub
+
+    Private Sub Btn_setSave_Click(sender As Object, e As EventArgs) Handles Btn_setSave.Click
+        MezokMentese(BeallitasMezok())
+    End Sub
+
+    Private Sub Btn_SettingReset_Click(sender As Object, e As EventArgs) Handles Btn_SettingReset.Click
+        'Alaphelyzet: a beállítások alapértékei, az eszköz azonosító marad
+        For Each mezo In BeallitasMezok()
+            Dim alapertek As String = My.Settings.Properties(mezo.Name).DefaultValue
+            If TypeOf mezo Is CheckBox Then
+                CType(mezo, CheckBox).Checked = CBool(alapertek)
+            Else
+                mezo.Text = alapertek
+            End If
+        Next
+        MezokMentese(BeallitasMezok())
+    End Sub
+
+    Private Sub Btn_mob_func_Click(sender As Object, e As EventArgs) Handles Btn_mob_func1.Click, Btn_mob_func2.Click, Btn_mob_func3.Click
+        'A sor linkje QR kódként, alatta a sor neve
+        Dim sor As String = CType(sender, Button).Name.Substring("Btn_mob_func".Length)
+        QrCodeImgControl1.Text = TabPage4.Controls("Txt_mob_link" & sor).Text
+        QrCodeImgControl1.Visible = True
+        lbl_mobFuncSelNev.Text = TabPage4.Controls("Txt_mob_nev" & sor).Text
+        Btn_mobFuncPrint.Visible = True
+    End Sub
+
+    Private Sub Btn_mob_Save_Click(sender As Object, e As EventArgs) Handles Btn_mob_Save.Click
+        MezokMentese(MobilMezok())
+    End Sub
+
+    Private glb_MobilNyomtatvany As PrintDocument
+
+    Private Sub Btn_mobFuncPrint_Click(sender As Object, e As EventArgs) Handles Btn_mobFuncPrint.Click, Button3.Click
+        'A6 badge, a QR kód és alatta a név középre
+        glb_MobilNyomtatvany = New PrintDocument
+        glb_MobilNyomtatvany.DefaultPageSettings.PaperSize = New PaperSize("A6", 413, 583)
+        AddHandler glb_MobilNyomtatvany.PrintPage, AddressOf MobilNyomtatas
+        Tmr_nyomtatatKesl.Enabled = True
+    End Sub
+
+    Private Sub MobilNyomtatas(sender As Object, ev As PrintPageEventArgs)
+        Dim lap As Rectangle = ev.PageBounds
+        Dim kep As Image = QrCodeImgControl1.Image
+        Dim kepHelye As New Rectangle((lap.Width - kep.Width) \ 2, (lap.Height - kep.Height) \ 2 - 40, kep.Width, kep.Height)
+        ev.Graphics.DrawImage(kep, kepHelye)
+        Dim nevSzelesseg As Single = ev.Graphics.MeasureString(lbl_mobFuncSelNev.Text, lbl_mobFuncSelNev.Font).Width
+        ev.Graphics.DrawString(lbl_mobFuncSelNev.Text, lbl_mobFuncSelNev.Font, Brushes.Black, (lap.Width - nevSzelesseg) / 2, kepHelye.Bottom + 10)
+    End Sub
+
+    Private Sub Tmr_nyomtatatKesl_Tick(sender As Object, e As EventArgs) Handles Tmr_nyomtatatKesl.Tick
+        Tmr_nyomtatatKesl.Enabled = False
+        Try
+            If Chk_printPreview.Checked Then
+                PrintPreviewDialog1.Document = glb_MobilNyomtatvany
+                PrintPreviewDialog1.ShowDialog()
+            Else
+                glb_MobilNyomtatvany.Print()
+            End If
+        Catch ex As Exception
+            MsgBox("Hiba / Error: " & ex.Message)
+        End Try
+    End Sub
+
+    Private Sub TabControl1_KeyDown(sender As Object, e As KeyEventArgs) Handles TabControl1.KeyDown
+        'F12: szerviz vezérlők mutatása / elrejtése
+        If e.KeyCode = Keys.F12 Then
+            Dim lathato As Boolean = Not Button4.Visible
+            For Each vezerlo As Control In {Button3, Button4, Btn_CamRead, Btn_ReadFullParticipants, Chk_Full_list_keret, Label17,
+                                            Txt_PrintOutID_forFullList, Chk_FullList_WriteExist, Chk_A4BadgeWithTickets}
+                vezerlo.Visible = lathato
+            Next
+        End If
     End Sub
 
     Private Sub Btn_TicketFolder_Click(sender As Object, e As EventArgs) Handles Btn_TicketFolder.Click

@@ -84,6 +84,282 @@ Namespace My
                 Me("HostesViewSize") = Value
             End Set
         End Property
+
+        <Global.System.Configuration.UserScopedSettingAttribute(), _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
+         Global.System.Configuration.DefaultSettingValueAttribute("")> _
+        Public Property Txt_ConfID() As String
+            Get
+                Return CType(Me("Txt_ConfID"), String)
+            End Get
+            Set
+                Me("Txt_ConfID") = Value
+            End Set
+        End Property
+
+        <Global.System.Configuration.UserScopedSettingAttribute(), _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
+         Global.System.Configuration.DefaultSettingValueAttribute("")> _
+        Public Property Txt_ConfPassw() As String
+            Get
+                Return CType(Me("Txt_ConfPassw"), String)
+            End Get
+            Set
+                Me("Txt_ConfPassw") = Value
+            End Set
+        End Property
+
+        <Global.System.Configuration.UserScopedSettingAttribute(), _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
+         Global.System.Configuration.DefaultSettingValueAttribute("")> _
+        Public Property Txt_Webserver_Link() As String
+            Get
+                Return CType(Me("Txt_Webserver_Link"), String)
+            End Get
+            Set
+                Me("Txt_Webserver_Link") = Value
+            End Set
+        End Property
+
+        <Global.System.Configuration.UserScopedSettingAttribute(), _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
+         Global.System.Configuration.DefaultSettingValueAttribute("")> _
+        Public Property Txt_WinDevName() As String
+            Get
+                Return CType(Me("Txt_WinDevName"), String)
+            End Get
+            Set
+                Me("Txt_WinDevName") = Value
+            End Set
+        End Property
+
+        <Global.System.Configuration.UserScopedSettingAttribute(), _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
+         Global.System.Configuration.DefaultSettingValueAttribute("Jegyek képkönyvtára")> _
+        Public Property Lbl_TicketFolder() As String
+            Get
+                Return CType(Me("Lbl_TicketFolder"), String)
+            End Get
+            Set
+                Me("Lbl_TicketFolder") = Value
+            End Set
+        End Property
+
+        <Global.System.Configuration.UserScopedSettingAttribute(), _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
+         Global.System.Configuration.DefaultSettingValueAttribute("")> _
+        Public Property Txt_PrintOutID_forFullList() As String
+            Get
+                Return CType(Me("Txt_PrintOutID_forFullList"), String)
+            End Get
+            Set
+                Me("Txt_PrintOutID_forFullList") = Value
+            End Set
+        End Property
+
+        <Global.System.Configuration.UserScopedSettingAttribute(), _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
+         Global.System.Configuration.DefaultSettingValueAttribute("True")> _
+        Public Property Chk_logging() As Boolean
+            Get
+                Return CType(Me("Chk_logging"), Boolean)
+            End Get
+            Set
+                Me("Chk_logging") = Value
+            End Set
+        End Property
+
+        <Global.System.Configuration.UserScopedSettingAttribute(), _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
+         Global.System.Configuration.DefaultSettingValueAttribute("False")> _
+        Public Property Chk_loggingDisp() As Boolean
+            Get
+                Return CType(Me("Chk_loggingDisp"), Boolean)
+            End Get
+            Set
+                Me("Chk_loggingDisp") = Value
+            End Set
+        End Property
+
+        <Global.System.Configuration.UserScopedSettingAttribute(), _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
+         Global.System.Configuration.DefaultSettingValueAttribute("False")> _
+        Public Property Chk_printPreview() As Boolean
+            Get
+                Return CType(Me("Chk_printPreview"), Boolean)
+            End Get
+            Set
+                Me("Chk_printPreview") = Value
+            End Set
+        End Property
+
+        <Global.System.Configuration.UserScopedSettingAttribute(), _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
+         Global.System.Configuration.DefaultSettingValueAttribute("False")> _
+        Public Property Chk_HostesView() As Boolean
+            Get
+                Return CType(Me("Chk_HostesView"), Boolean)
+            End Get
+            Set
+                Me("Chk_HostesView") = Value
+            End Set
+        End Property
+
+        <Global.System.Configuration.UserScopedSettingAttribute(), _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
+         Global.System.Configuration.DefaultSettingValueAttribute("False")> _
+        Public Property Chk_StopBeforePrinting() As Boolean
+            Get
+                Return CType(Me("Chk_StopBeforePrinting"), Boolean)
+            End Get
+            Set
+                Me("Chk_StopBeforePrinting") = Value
+            End Set
+        End Property
+
+        <Global.System.Configuration.UserScopedSettingAttribute(), _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
+         Global.System.Configuration.DefaultSettingValueAttribute("False")> _
+        Public Property Chk_SpecialQR() As Boolean
+            Get
+                Return CType(Me("Chk_SpecialQR"), Boolean)
+            End Get
+            Set
+                Me("Chk_SpecialQR") = Value
+            End Set
+        End Property
+
+        <Global.System.Configuration.UserScopedSettingAttribute(), _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
+         Global.System.Configuration.DefaultSettingValueAttribute("False")> _
+        Public Property Chk_Full_list_keret() As Boolean
+            Get
+                Return CType(Me("Chk_Full_list_keret"), Boolean)
+            End Get
+            Set
+                Me("Chk_Full_list_keret") = Value
+            End Set
+        End Property
+
+        <Global.System.Configuration.UserScopedSettingAttribute(), _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
+         Global.System.Configuration.DefaultSettingValueAttribute("False")> _
+        Public Property Chk_FullList_WriteExist() As Boolean
+            Get
+                Return CType(Me("Chk_FullList_WriteExist"), Boolean)
+            End Get
+            Set
+                Me("Chk_FullList_WriteExist") = Value
+            End Set
+        End Property
+
+        <Global.System.Configuration.UserScopedSettingAttribute(), _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
+         Global.System.Configuration.DefaultSettingValueAttribute("")> _
+        Public Property Cmb_mob_func1() As String
+            Get
+                Return CType(Me("Cmb_mob_func1"), String)
+            End Get
+            Set
+                Me("Cmb_mob_func1") = Value
+            End Set
+        End Property
+
+        <Global.System.Configuration.UserScopedSettingAttribute(), _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
+         Global.System.Configuration.DefaultSettingValueAttribute("")> _
+        Public Property Txt_mob_link1() As String
+            Get
+                Return CType(Me("Txt_mob_link1"), String)
+            End Get
+            Set
+                Me("Txt_mob_link1") = Value
+            End Set
+        End Property
+
+        <Global.System.Configuration.UserScopedSettingAttribute(), _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
+         Global.System.Configuration.DefaultSettingValueAttribute("")> _
+        Public Property Txt_mob_nev1() As String
+            Get
+                Return CType(Me("Txt_mob_nev1"), String)
+            End Get
+            Set
+                Me("Txt_mob_nev1") = Value
+            End Set
+        End Property
+
+        <Global.System.Configuration.UserScopedSettingAttribute(), _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
+         Global.System.Configuration.DefaultSettingValueAttribute("")> _
+        Public Property Cmb_mob_func2() As String
+            Get
+                Return CType(Me("Cmb_mob_func2"), String)
+            End Get
+            Set
+                Me("Cmb_mob_func2") = Value
+            End Set
+        End Property
+
+        <Global.System.Configuration.UserScopedSettingAttribute(), _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
+         Global.System.Configuration.DefaultSettingValueAttribute("")> _
+        Public Property Txt_mob_link2() As String
+            Get
+                Return CType(Me("Txt_mob_link2"), String)
+            End Get
+            Set
+                Me("Txt_mob_link2") = Value
+            End Set
+        End Property
+
+        <Global.System.Configuration.UserScopedSettingAttribute(), _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
+         Global.System.Configuration.DefaultSettingValueAttribute("")> _
+        Public Property Txt_mob_nev2() As String
+            Get
+                Return CType(Me("Txt_mob_nev2"), String)
+            End Get
+            Set
+                Me("Txt_mob_nev2") = Value
+            End Set
+        End Property
+
+        <Global.System.Configuration.UserScopedSettingAttribute(), _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
+         Global.System.Configuration.DefaultSettingValueAttribute("")> _
+        Public Property Cmb_mob_func3() As String
+            Get
+                Return CType(Me("Cmb_mob_func3"), String)
+            End Get
+            Set
+                Me("Cmb_mob_func3") = Value
+            End Set
+        End Property
+
+        <Global.System.Configuration.UserScopedSettingAttribute(), _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
+         Global.System.Configuration.DefaultSettingValueAttribute("")> _
+        Public Property Txt_mob_link3() As String
+            Get
+                Return CType(Me("Txt_mob_link3"), String)
+            End Get
+            Set
+                Me("Txt_mob_link3") = Value
+            End Set
+        End Property
+
+        <Global.System.Configuration.UserScopedSettingAttribute(), _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
+         Global.System.Configuration.DefaultSettingValueAttribute("")> _
+        Public Property Txt_mob_nev3() As String
+            Get
+                Return CType(Me("Txt_mob_nev3"), String)
+            End Get
+            Set
+                Me("Txt_mob_nev3") = Value
+            End Set
+        End Property
     End Class
 End Namespace
 
