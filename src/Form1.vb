@@ -692,6 +692,26 @@ Partial Public Class Form1
     End Sub
 
 
+    Private Sub Btn_CamRead_Click(sender As Object, e As EventArgs) Handles Btn_CamRead.Click
+        glb_WebcamStarted = 1
+        If Not BackgroundWorker1.IsBusy Then
+            BackgroundWorker1.RunWorkerAsync()
+        End If
+    End Sub
+
+    Private Sub BackgroundWorker1_DoWork(sender As Object, e As DoWorkEventArgs) Handles BackgroundWorker1.DoWork
+        'ZBar zbarcam: minden felismert kód egy sor (QR-Code:<szöveg>), a QRPrint Tmr_logolas veszi fel
+        Dim kamera As New Process
+        kamera.StartInfo.FileName = "zbarcam"
+        kamera.StartInfo.UseShellExecute = False
+        kamera.StartInfo.RedirectStandardOutput = True
+        kamera.StartInfo.CreateNoWindow = True
+        kamera.Start()
+        Do While Not kamera.StandardOutput.EndOfStream
+            glb_sUotput = kamera.StandardOutput.ReadLine()
+        Loop
+    End Sub
+
     Private Sub Tmr_webcamRead_Tick(sender As Object, e As EventArgs) Handles Tmr_webcamRead.Tick
 
     End Sub
