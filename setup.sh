@@ -66,3 +66,7 @@ lpstat -d 2>/dev/null | grep -q "PDF" || lpadmin -d PDF
 
 # The sound card's stand-in: ALSA's default device appends what is played to $FENVOVIA_SOUND.
 export ALSA_CONFIG_PATH="$here/stubs/alsa/asound.conf" FENVOVIA_SOUND="$state/sound.raw"
+
+# The webcam's stand-in: stubs/zbarcam, first on PATH, reads the pictures put into $ZBARCAM_DIR.
+export PATH="$here/stubs:$PATH" ZBARCAM_DIR="$state/camera"
+mkdir -p "$ZBARCAM_DIR"
