@@ -48,7 +48,7 @@ Public Class TCPconnection
         msg("Client Started")
         ' A fresh client per click, since Disconnect leaves clientSocket as Nothing.
         clientSocket = New System.Net.Sockets.TcpClient()
-        clientSocket.Connect("192.168.0.172", 8087)
+        clientSocket.Connect(My.Settings.TCPServerAddress, 8087)
         Label1.Text = "Client Socket Program - Server Connected ..."
 
     End Sub
@@ -58,8 +58,8 @@ Public Class TCPconnection
     End Sub
 
     Private Sub Button4_Click(sender As Object, e As EventArgs) Handles Button4.Click
-        clientSocket.Client.Disconnect(False)
         clientSocket.Client.Shutdown(SocketShutdown.Both)
+        clientSocket.Client.Disconnect(False)
         clientSocket.Close()
         clientSocket = Nothing
         Label1.Text = "Client Socket Program - Server close"

@@ -360,6 +360,15 @@ Namespace My
                 Me("Txt_mob_nev3") = Value
             End Set
         End Property
+
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(), _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
+         Global.System.Configuration.DefaultSettingValueAttribute("192.168.0.172")> _
+        Public ReadOnly Property TCPServerAddress() As String
+            Get
+                Return CType(Me("TCPServerAddress"), String)
+            End Get
+        End Property
     End Class
 End Namespace
 
