@@ -828,9 +828,8 @@ Partial Public Class Form1
 
         'WebserverLink-et úgy adom hozzá, hogy ha lókális 192-es az IP cím az a vége (küld nekem egy URL-t a Client és abból a néhány utolsó karaktert veszek
         Dim ping_webserverlink As String = "0"
-        ' If the link contains a "0" anywhere, the target stays the literal "0" and that is what
-        ' gets pinged.
-        If GLB_WebserverLinkPinghez.Contains(ping_webserverlink) Then
+        ' An empty link leaves nothing to ping: the target stays the literal "0".
+        If GLB_WebserverLinkPinghez = "" Then
             'Üres a változó nincs mit piningelni.Rögtön a másik ciklusba ugrik
         Else
             ping_webserverlink = GLB_WebserverLinkPinghez
@@ -873,7 +872,6 @@ Partial Public Class Form1
                 End If
                 Try
                     Dim mPing = New Ping
-                    mPing.SendAsyncCancel()
                     ' An unresolvable host throws here, and the Catch below counts it as an error
                     ' instead of ending the loop.
                     Dim reply = mPing.Send(ping_webserverlink, 1000)

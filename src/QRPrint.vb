@@ -1996,7 +1996,6 @@ Public Class QRPrint
             End If
 
             Dim ping As New System.Net.NetworkInformation.Ping
-            ping.SendAsyncCancel()
             Dim pingresult As System.Net.NetworkInformation.PingReply
             pingresult = ping.Send(v_IPaddr, 600)
             If pingresult.Status = System.Net.NetworkInformation.IPStatus.Success Then
