@@ -38,6 +38,12 @@ Module Desk
         button.PerformClick()
     End Sub
 
+    ''' <summary>Presses a key on the main window's tabs.</summary>
+    Sub Press(main As FenvoVia.Form1, key As Keys)
+        GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
+            Invoke(main.TabControl1, {New KeyEventArgs(key)})
+    End Sub
+
     ''' <summary>Refreshes the function list and starts the function of that name.</summary>
     Function StartFunction(main As FenvoVia.Form1, name As String) As FenvoVia.QRPrint
         Click(main.Btn_LoadQueriesList)

@@ -67,10 +67,9 @@ Public Class SettingsTests
                    Dim service As Control() = {main.Button3, main.Button4, main.Btn_CamRead, main.Btn_ReadFullParticipants, main.Chk_Full_list_keret,
                                                main.Label17, main.Txt_PrintOutID_forFullList, main.Chk_FullList_WriteExist, main.Chk_A4BadgeWithTickets}
                    main.TabControl1.SelectedTab = main.TabPage2
-                   Dim keyDown = GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-                   keyDown.Invoke(main.TabControl1, {New KeyEventArgs(Keys.F12)})
+                   Desk.Press(main, Keys.F12)
                    Assert.All(service, Sub(c) Assert.True(c.Visible, c.Name))
-                   keyDown.Invoke(main.TabControl1, {New KeyEventArgs(Keys.F12)})
+                   Desk.Press(main, Keys.F12)
                    Assert.All(service, Sub(c) Assert.False(c.Visible, c.Name))
                End Sub)
     End Sub

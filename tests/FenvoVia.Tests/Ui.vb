@@ -13,7 +13,7 @@ Module Ui
     Public ReadOnly Messages As New List(Of String)
     ''' <summary>The print previews shown since the last ClearMessages; each is closed once seen.</summary>
     Public ReadOnly Previews As New List(Of PrintPreviewDialog)
-    ''' <summary>How the next message boxes are answered.</summary>
+    ''' <summary>How the next message boxes are answered; other dialogs (a folder browser) are answered OK.</summary>
     Public Answer As DialogResult = DialogResult.OK
 
     Sub Run(action As Action)
@@ -69,6 +69,8 @@ Module Ui
                 Dim text = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f)
                 Messages.Add(CStr(text))
                 f.DialogResult = Answer
+            ElseIf f.GetType().Name = "DialogForm" AndAlso f.Visible Then
+                f.DialogResult = DialogResult.OK
             ElseIf TypeOf f Is PrintPreviewDialog AndAlso f.Visible Then
                 Previews.Add(CType(f, PrintPreviewDialog))
                 f.Close()

@@ -8,8 +8,7 @@ Public Class WebcamTests
                    Stand.EnableThisDevice()
                    Dim reader = Desk.StartFunction(main, "Identification")
                    main.TabControl1.SelectedTab = main.TabPage2
-                   GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
-                       Invoke(main.TabControl1, {New KeyEventArgs(Keys.F12)})
+                   Desk.Press(main, Keys.F12)
                    Desk.Click(main.Btn_CamRead)
 
                    Dim badge As New Gma.QrCodeNet.Encoding.Windows.Forms.QrCodeImgControl With {.Size = New Size(200, 200)}
@@ -19,8 +18,7 @@ Public Class WebcamTests
                    IO.File.Move(picture, IO.Path.Combine(Environment.GetEnvironmentVariable("ZBARCAM_DIR"), "seen.png"))
                    Scanner.Shows(reader, "Azonosítás / Identification", "Anna Kovacs")
                    Assert.Contains("Érzékelt Webcam QR kód: DEMO000001", main.Pubglb_log)
-                   GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
-                       Invoke(main.TabControl1, {New KeyEventArgs(Keys.F12)})
+                   Desk.Press(main, Keys.F12)
                End Sub)
     End Sub
 End Class
