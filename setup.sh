@@ -13,7 +13,8 @@ fi
 # A display for Windows Forms: Xvfb on :99 unless one is set.
 if [ -z "$DISPLAY" ]; then
     export DISPLAY=:99
-    if ! xdpyinfo >/dev/null 2>&1 && [ ! -e /tmp/.X11-unix/X99 ]; then
+    if ! { [ -f /tmp/.X99-lock ] && kill -0 "$(tr -d ' ' < /tmp/.X99-lock)" 2>/dev/null; }; then
+        rm -f /tmp/.X99-lock /tmp/.X11-unix/X99
         (Xvfb :99 -screen 0 1280x1024x24 >/dev/null 2>&1 &)
         for i in $(seq 50); do [ -e /tmp/.X11-unix/X99 ] && break; sleep 0.1; done
     fi

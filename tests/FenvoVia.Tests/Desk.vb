@@ -23,6 +23,10 @@ Module Desk
         main.Txt_ConfID.Text = "1"
         main.Txt_ConfPassw.Text = "demo"
         main.Txt_WinDevName.Text = "Desk-1"
+        main.Chk_logging.Checked = True
+        For Each choice In {main.Chk_printPreview, main.Chk_StopBeforePrinting, main.Chk_HostesView, main.Chk_SpecialQR}
+            choice.Checked = False
+        Next
         Return main
     End Function
 

@@ -29,6 +29,22 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
+    Sub DeviceIdOfThreeCharactersLoadsNothing()
+        Ui.Run(Sub()
+                   Dim main = Desk.Open()
+                   Dim deviceId = MySettings.Default.WinDevID
+                   MySettings.Default.WinDevID = "abc"
+                   Try
+                       Desk.Click(main.Btn_LoadQueriesList)
+                   Finally
+                       MySettings.Default.WinDevID = deviceId
+                   End Try
+                   Assert.Equal({"Nincs megfelelő gépazonosító! / No matching machine ID! "}, Ui.Messages)
+                   Assert.Empty(main.Cmb_ListOfQueries.Items)
+               End Sub)
+    End Sub
+
+    <Fact>
     Sub PermissionRequestRecordsThisDeviceNotEnabled()
         Ui.Run(Sub()
                    Dim main = Desk.Open()
