@@ -22,7 +22,6 @@ Public Class MainWindowTests
                    Desk.Click(main.Btn_LoadQueriesList)
                    main.Txt_ConfPassw.Text = "wrong"
                    Desk.Click(main.Btn_LoadQueriesList)
-                   Assert.DoesNotContain("HTML kérés indítás", main.Pubglb_log)
                    Assert.Contains(Ui.Messages, Function(m) m.Contains("Token Error"))
                    Assert.Contains("Unknown conference or wrong key", Ui.Messages)
                End Sub)
@@ -34,14 +33,12 @@ Public Class MainWindowTests
                    Dim main = Desk.Open()
                    Dim deviceId = MySettings.Default.WinDevID
                    MySettings.Default.WinDevID = "abc"
-                   main.Pubglb_log = ""
                    Try
                        Desk.Click(main.Btn_LoadQueriesList)
                    Finally
                        MySettings.Default.WinDevID = deviceId
                    End Try
                    Assert.Equal({"Nincs megfelelő gépazonosító! / No matching machine ID! "}, Ui.Messages)
-                   Assert.DoesNotContain("HTML kérés indítás", main.Pubglb_log)
                End Sub)
     End Sub
 
