@@ -28,7 +28,7 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
-    Sub DeviceIdOfThreeCharactersLoadsNothing()
+    Sub DeviceIdOfThreeCharactersIsRefused()
         Ui.Run(Sub()
                    Dim main = Desk.Open()
                    Dim deviceId = MySettings.Default.WinDevID
