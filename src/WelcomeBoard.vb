@@ -71,8 +71,9 @@ Public Class WelcomeBoard
         End If
         Udvozlo.Visible = True
         Udvozlo.BringToFront()
-        CType(CType(Udvozlo, System.Windows.Forms.Integration.ElementHost).Child, UserControl1).Visibility = System.Windows.Visibility.Visible
-        CType(CType(Udvozlo, System.Windows.Forms.Integration.ElementHost).Child, UserControl1).StartWelcome(nev)
+        Dim udvozloTabla = CType(CType(Udvozlo, System.Windows.Forms.Integration.ElementHost).Child, UserControl1)
+        udvozloTabla.Visibility = System.Windows.Visibility.Visible
+        udvozloTabla.StartWelcome(nev)
     End Sub
 
     Private Sub Tmr_Welcome_Tick(sender As Object, e As EventArgs) Handles Tmr_Welcome.Tick
