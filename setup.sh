@@ -22,6 +22,10 @@ fi
 # The ticket folder's paths are written with backslashes.
 export MONO_IOMAP=all
 
+# The HTML engine's stand-in (stubs/MonoWebKit), which Mono's WebBrowser loads by name: it draws nothing.
+dotnet build -v q -nologo "$here/stubs/MonoWebKit/MonoWebKit.vbproj" >/dev/null || return 1
+export MONO_BROWSER_ENGINE=webkit MONO_PATH="$here/stubs/MonoWebKit/bin/Debug/net48"
+
 # The check-in web server's stand-in (stubs/CheckinServer): a test CA trusted by the system and Mono, a
 # certificate for checkin.example, the host names on this machine, and the server on 127.0.0.1:443.
 state=/var/lib/fenvovia

@@ -6,12 +6,19 @@ Public Class QRReaderTests
     End Function
 
     <Fact>
-    Sub StartWithoutAChoiceSaysWrongConfig()
+    Sub StartWithoutAChoiceSaysWrongConfigWhileTheReaderGoesOn()
         Ui.Run(Sub()
                    Dim main = Desk.Open()
+                   Stand.EnableThisDevice()
+                   Dim reader = Desk.StartFunction(main, "Identification")
+                   ' A closed hostess view shuts its HTML engine down.
+                   MyProject.Forms.HostesView.Show()
+                   MyProject.Forms.HostesView.Close()
                    Desk.Click(main.Btn_LoadQueriesList)
                    Desk.Click(main.Btn_StartQueriesFunc)
                    Assert.Equal({"Hibás konfig! Válasszon a listából! / Wrong Config! Please select one from the list!"}, Ui.Messages)
+                   Scanner.Scan(reader, "DEMO000001")
+                   Scanner.Shows(reader, "Azonosítás / Identification", "Condition OK")
                End Sub)
     End Sub
 
