@@ -146,7 +146,7 @@ Partial Public Class Form1
         'F12: szerviz vezérlők mutatása / elrejtése
         If e.KeyCode = Keys.F12 Then
             Dim lathato As Boolean = Not Button4.Visible
-            For Each vezerlo As Control In {Button3, Button4, Btn_CamRead, Btn_ReadFullParticipants, Chk_Full_list_keret, Label17,
+            For Each vezerlo As Control In {Button3, Button4, Button6, Btn_CamRead, Btn_ReadFullParticipants, Chk_Full_list_keret, Label17,
                                             Txt_PrintOutID_forFullList, Chk_FullList_WriteExist, Chk_A4BadgeWithTickets}
                 vezerlo.Visible = lathato
             Next

@@ -64,7 +64,7 @@ Public Class SettingsTests
     Sub F12ShowsAndHidesTheServiceControls()
         Ui.Run(Sub()
                    Dim main = Desk.Open()
-                   Dim service As Control() = {main.Button3, main.Button4, main.Btn_CamRead, main.Btn_ReadFullParticipants, main.Chk_Full_list_keret,
+                   Dim service As Control() = {main.Button3, main.Button4, main.Button6, main.Btn_CamRead, main.Btn_ReadFullParticipants, main.Chk_Full_list_keret,
                                                main.Label17, main.Txt_PrintOutID_forFullList, main.Chk_FullList_WriteExist, main.Chk_A4BadgeWithTickets}
                    main.TabControl1.SelectedTab = main.TabPage2
                    Desk.Press(main, Keys.F12)

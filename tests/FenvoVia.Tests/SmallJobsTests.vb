@@ -37,18 +37,18 @@ Public Class SmallJobsTests
     Sub NetworkMonitorColoursTheStatusByThePings()
         Ui.Run(Sub()
                    Dim main = Desk.Open()
-                   ' Button6 is hidden in the designer; its click is raised directly.
-                   Dim pressButton6 = Sub() GetType(Button).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(main.Button6, {EventArgs.Empty})
-                   pressButton6()
+                   Desk.Press(main, Keys.F12)
+                   Desk.Click(main.Button6)
                    Assert.True(Ui.WaitFor(Function() main.Lbl_PingMonitor.Text.Contains("Success: 10/10"), 40), main.Lbl_PingMonitor.Text)
                    Assert.Equal(Color.Black, main.Lbl_PingMonitor.ForeColor)
 
                    ' A link with a "0" in it is pinged by its own host name.
                    main.Txt_Webserver_Link.Text = "https://unreachable0.invalid"
                    Assert.True(Ui.WaitFor(Function() Not main.BackgroundWorker_Ping.IsBusy, 30))
-                   pressButton6()
+                   Desk.Click(main.Button6)
                    Assert.True(Ui.WaitFor(Function() main.Lbl_PingMonitor.Text.Contains("Network Error"), 40), main.Lbl_PingMonitor.Text)
                    Assert.Equal(Color.Red, main.Lbl_PingMonitor.ForeColor)
+                   Desk.Press(main, Keys.F12)
                    main.Timer_pingMonitor.Enabled = False
                End Sub)
     End Sub
