@@ -18,7 +18,7 @@ Partial Public Class Form1
     Public Glb_Full_ParticipantsList(,) As Object
     Public GLB_Full_Partic_Szama As Integer
     Public GLB_Full_Partic_AktPrint As Integer
-    Public Pubglb_log As String
+    Public Pubglb_log As String = ""
 
     Public Glb_PrintOuts_Tomb(,) As String
     Public Glb_Printouts_Konfigszam As Integer

@@ -242,4 +242,24 @@ Public Class QRReaderTests
                    Assert.Contains("Készülék jogosultság automatikus ellenőrzése..", Stand.Rows("Log").Single()("Text").ToString())
                End Sub)
     End Sub
+
+    <Fact>
+    Sub TenthReadGoesOnWithLoggingOff()
+        Ui.Run(Sub()
+                   Dim main = Desk.Open()
+                   Stand.EnableThisDevice()
+                   main.Chk_logging.Checked = False
+                   Desk.Click(main.Btn_setSave)
+                   main.Close()
+                   main = MyProject.Forms.Form1
+                   main.Show()
+                   Dim reader = Desk.StartFunction(main, "Identification")
+                   ' The eleventh read ends with 10 reads counted, and the next read waits for that check.
+                   For i = 0 To 11
+                       Scanner.Scan(reader, "DEMO000001")
+                       Scanner.Shows(reader, "Azonosítás / Identification", "Condition OK")
+                   Next
+                   Assert.Equal("", main.Pubglb_log)
+               End Sub)
+    End Sub
 End Class
