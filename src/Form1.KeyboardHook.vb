@@ -81,7 +81,7 @@ Partial Class Form1
                     Tmr_hookNewReadSafety2.Enabled = False
                     QRPrint.glb_QRCode = glb_Hook_Code
                     QRPrint.Logolas("Háttér olvasás, érzékelt QR kód: " & glb_Hook_Code)
-                    QRPrint.VanQRkod()
+                    BeginInvoke(New MethodInvoker(AddressOf QRPrint.VanQRkod)) 'a hook eljárás visszatérése után olvas, a Windows eldobja a lassú hookot
                     Tmr_hookNewReadSafety.Enabled = True
                 End If
             Else
