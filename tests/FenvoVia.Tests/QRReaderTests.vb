@@ -143,14 +143,17 @@ Public Class QRReaderTests
     <Fact>
     Sub DevicesRefuseEntriesUnderTwoCharacters()
         Ui.Run(Sub()
-                   Desk.Open()
+                   Dim main = Desk.Open()
+                   Stand.EnableThisDevice()
+                   Dim reader = Desk.StartFunction(main, "Devices")
+                   Scanner.Scan(reader, "DEMO000003")
+                   Assert.True(Ui.WaitFor(Function() MyProject.Forms.Devices.Visible AndAlso reader.glb_folyamatID = 1))
                    Dim devices = MyProject.Forms.Devices
-                   devices.GLB_DevicesTExt = "Laptop,Phone"
-                   devices.Show()
                    devices.DGV1.Rows.Add(Nothing, "X")
                    Desk.Click(devices.Btn_DevicesStore)
                    Assert.Contains(Ui.Messages, Function(m) m.StartsWith("Minimum 2 karakternek"))
-                   Assert.Equal(0, MyProject.Forms.QRPrint.Glb_UpdValue4_sending)
+                   Assert.Equal(0, reader.Glb_UpdValue4_sending)
+                   Assert.True(devices.Visible AndAlso reader.Visible)
                    devices.Close()
                End Sub)
     End Sub
