@@ -32,7 +32,7 @@ Module Module1
     End Sub
     Private counter As Integer
     Public Sub msg(mesg As String)
-        mesg.Trim()
+        mesg = mesg.Trim()
         Console.WriteLine(" >> " + mesg)
     End Sub
 
@@ -72,6 +72,7 @@ Module Module1
             Dim sendBytes As [Byte]()
             Dim serverResponse As String
             Dim rCount As Integer
+            Dim bytesRead As Integer
 
             Dim msgTextBox As String
 
@@ -86,8 +87,10 @@ Module Module1
                     End If
 
                     If outStream.DataAvailable = True Then
-                        outStream.Read(bytesFrom, 0, Math.Min(clientSocket.Available, bytesFrom.Length))
-                        dataFromClient = System.Text.Encoding.ASCII.GetString(bytesFrom)
+                        ' A message may arrive over several reads: they are gathered until its "$" comes.
+                        bytesRead += outStream.Read(bytesFrom, bytesRead, Math.Min(clientSocket.Available, bytesFrom.Length - bytesRead))
+                        dataFromClient = System.Text.Encoding.ASCII.GetString(bytesFrom, 0, bytesRead)
+                        If dataFromClient.IndexOf("$") < 0 Then Continue While
                         dataFromClient = dataFromClient.Substring(0, dataFromClient.IndexOf("$"))
                         msg("From client-" + clNo + ":" + dataFromClient)
                         Glb_TCPIP_QRCODE = dataFromClient
@@ -105,7 +108,7 @@ Module Module1
                     MsgBox("TCPHiba: " + ex.ToString())
                 End Try
             End While
-
+            clientSocket.Close()
 
         End Sub
     End Class

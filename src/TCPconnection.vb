@@ -30,8 +30,8 @@ Public Class TCPconnection
             System.Threading.Thread.Sleep(100)
             ' The buffer holds 10025 bytes; a larger Available makes Read throw, and above 32767
             ' CShort overflows first, both ending in the Catch.
-            outStream.Read(inStream, 0, CShort(clientSocket.Available()))
-            Dim returndata As String = System.Text.Encoding.ASCII.GetString(inStream)
+            receivedBytesLen = outStream.Read(inStream, 0, CShort(clientSocket.Available()))
+            Dim returndata As String = System.Text.Encoding.ASCII.GetString(inStream, 0, receivedBytesLen)
             msg("Data from Server : " + returndata)
         Catch ex As Exception
             MsgBox(ex.Message)
@@ -46,7 +46,8 @@ Public Class TCPconnection
 
 
         msg("Client Started")
-        ' A fresh client per click, since Disconnect leaves clientSocket as Nothing.
+        ' A fresh client per click, since Disconnect leaves clientSocket as Nothing; an open one is closed first.
+        clientSocket?.Close()
         clientSocket = New System.Net.Sockets.TcpClient()
         clientSocket.Connect(My.Settings.TCPServerAddress, 8087)
         Label1.Text = "Client Socket Program - Server Connected ..."
@@ -58,9 +59,13 @@ Public Class TCPconnection
     End Sub
 
     Private Sub Button4_Click(sender As Object, e As EventArgs) Handles Button4.Click
-        clientSocket.Client.Shutdown(SocketShutdown.Both)
-        clientSocket.Client.Disconnect(False)
-        clientSocket.Close()
+        Try
+            clientSocket.Client.Shutdown(SocketShutdown.Both)
+            clientSocket.Client.Disconnect(False)
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+        clientSocket?.Close()
         clientSocket = Nothing
         Label1.Text = "Client Socket Program - Server close"
     End Sub

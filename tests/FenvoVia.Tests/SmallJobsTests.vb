@@ -24,11 +24,20 @@ Public Class SmallJobsTests
                    Assert.Contains("Érzékelt TCPIP QR kód: Message from Client", main.Pubglb_log)
 
                    Using android As New Net.Sockets.TcpClient(Net.Dns.GetHostName(), 8087)
-                       Dim code = Text.Encoding.ASCII.GetBytes("DEMO000001$")
-                       android.GetStream().Write(code, 0, code.Length)
+                       ' The code arrives in two pieces, as a slow network may bring it.
+                       For Each piece In {"DEMO0", "00001$"}
+                           Dim code = Text.Encoding.ASCII.GetBytes(piece)
+                           android.GetStream().Write(code, 0, code.Length)
+                           Threading.Thread.Sleep(300)
+                       Next
                        Scanner.Shows(reader, "Azonosítás / Identification", "Anna Kovacs")
                    End Using
                    Desk.Click(tcp.Button4)
+                   Assert.Equal("Client Socket Program - Server close", tcp.Label1.Text)
+                   ' Disconnect once more, with nothing connected: the error is shown and the program goes on.
+                   Ui.Messages.Clear()
+                   Desk.Click(tcp.Button4)
+                   Assert.Single(Ui.Messages)
                    Assert.Equal("Client Socket Program - Server close", tcp.Label1.Text)
                End Sub)
     End Sub
