@@ -124,6 +124,8 @@ Public Class Tickets
 
     Private Sub Btn_Ticket1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_Ticket1.Click
         ValasztottJegy = 1
+        FelhasznalandoJegyek = 0
+        Lbl_felhasznalandoJegy.Text = FelhasznalandoJegyek
         Lbl_valasztottJegy.Text = b(1, 1)
         Lbl_elerhetoJegy.Text = b(1, 2)
         Grp_Felhasznal.Visible = True
@@ -135,6 +137,8 @@ Public Class Tickets
 
     Private Sub Btn_Ticket2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_Ticket2.Click
         ValasztottJegy = 2
+        FelhasznalandoJegyek = 0
+        Lbl_felhasznalandoJegy.Text = FelhasznalandoJegyek
         Lbl_valasztottJegy.Text = b(2, 1)
         Lbl_elerhetoJegy.Text = b(2, 2)
         Grp_Felhasznal.Visible = True
@@ -146,6 +150,8 @@ Public Class Tickets
 
     Private Sub Btn_Ticket3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_Ticket3.Click
         ValasztottJegy = 3
+        FelhasznalandoJegyek = 0
+        Lbl_felhasznalandoJegy.Text = FelhasznalandoJegyek
         Lbl_valasztottJegy.Text = b(3, 1)
         Lbl_elerhetoJegy.Text = b(3, 2)
         Grp_Felhasznal.Visible = True
@@ -157,6 +163,8 @@ Public Class Tickets
 
     Private Sub Btn_Ticket4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_Ticket4.Click
         ValasztottJegy = 4
+        FelhasznalandoJegyek = 0
+        Lbl_felhasznalandoJegy.Text = FelhasznalandoJegyek
         Lbl_valasztottJegy.Text = b(4, 1)
         Lbl_elerhetoJegy.Text = b(4, 2)
         Grp_Felhasznal.Visible = True

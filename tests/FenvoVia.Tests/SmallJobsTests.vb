@@ -70,13 +70,17 @@ Public Class SmallJobsTests
                    Dim tickets = MyProject.Forms.Tickets
                    Assert.Equal({"Étel: 3db", "Ital: 6db"}, {tickets.Btn_Ticket1.Text, tickets.Btn_Ticket2.Text})
                    Desk.Click(tickets.Btn_Ticket2)
+                   For Each button In {tickets.Btn_fel, tickets.Btn_fel, tickets.Btn_fel, tickets.Btn_fel, tickets.Btn_fel, tickets.Btn_Le}
+                       Desk.Click(button)
+                   Next
+                   Assert.Equal("4", tickets.Lbl_felhasznalandoJegy.Text)
+                   ' Another ticket type starts from none chosen, so no more than its own count is redeemed.
+                   Desk.Click(tickets.Btn_Ticket1)
+                   Assert.Equal("0", tickets.Lbl_felhasznalandoJegy.Text)
                    Desk.Click(tickets.Btn_fel)
-                   Desk.Click(tickets.Btn_fel)
-                   Desk.Click(tickets.Btn_Le)
-                   Assert.Equal("1", tickets.Lbl_felhasznalandoJegy.Text)
                    Desk.Click(tickets.Btn_Felhasznal)
-                   Assert.Equal("Étel;3|Ital;5|", tickets.TextBox1.Text)
-                   Assert.Equal("Ital: 5db", tickets.Btn_Ticket2.Text)
+                   Assert.Equal("Étel;2|Ital;6|", tickets.TextBox1.Text)
+                   Assert.Equal("Étel: 2db", tickets.Btn_Ticket1.Text)
                End Sub)
     End Sub
 
