@@ -12,6 +12,8 @@ Public Class UserControl1
     ''' at Left 15, Top 50, where the values hold.
     ''' </summary>
     Public Sub StartWelcome(Text As String)
+        ' EndWelcome hides the control when it ends, so each greeting shows it again.
+        Me.Visibility = Visibility.Visible
         AccessText1.Text = Text
         label1.Opacity = 1
         Dim animaDoubledwStart As New DoubleAnimation()

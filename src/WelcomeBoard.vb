@@ -71,9 +71,7 @@ Public Class WelcomeBoard
         End If
         Udvozlo.Visible = True
         Udvozlo.BringToFront()
-        Dim udvozloTabla = CType(CType(Udvozlo, System.Windows.Forms.Integration.ElementHost).Child, UserControl1)
-        udvozloTabla.Visibility = System.Windows.Visibility.Visible
-        udvozloTabla.StartWelcome(nev)
+        CType(CType(Udvozlo, System.Windows.Forms.Integration.ElementHost).Child, UserControl1).StartWelcome(nev)
     End Sub
 
     Private Sub Tmr_Welcome_Tick(sender As Object, e As EventArgs) Handles Tmr_Welcome.Tick
