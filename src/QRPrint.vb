@@ -211,8 +211,11 @@ Public Class QRPrint
 
     Private Sub BackgroundWorker1_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
         Dim args As ArgumentType = CType(e.Argument, ArgumentType)
-        glb_folyamatID = 2
-        Me.PictureBox1.Image = Image.FromFile("Connecting.gif")
+        ' The worker runs off the UI thread: the form is changed on its own thread.
+        Invoke(Sub()
+                   glb_folyamatID = 2
+                   Me.PictureBox1.Image = Image.FromFile("Connecting.gif")
+               End Sub)
 
         e.Result = DataUpload(args._link)  'adat beülővel indítás
     End Sub
@@ -1711,7 +1714,10 @@ Public Class QRPrint
     End Sub
 
     Sub Logolas(text As String)
-        If Form1.Chk_logging.Checked Then
+        ' Off the UI thread (DataUpload in the worker) Form1 would name another thread's instance.
+        If InvokeRequired Then
+            Invoke(Sub() Logolas(text))
+        ElseIf Form1.Chk_logging.Checked Then
             Form1.Pubglb_log = Form1.Pubglb_log & Environment.NewLine & Date.Now & " - " & text
         End If
     End Sub

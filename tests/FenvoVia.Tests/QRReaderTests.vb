@@ -97,6 +97,8 @@ Public Class QRReaderTests
                    Scanner.Scan(reader, "DEMO000001")
                    Scanner.Shows(reader, "Azonosítás / Identification", "Feltétel teljesült / Condition OK")
                    Assert.True(reader.PictureBox2.Visible)
+                   ' The request runs in the reader's worker, whose lines reach the desk's log too.
+                   Assert.Matches("Új QR kód: DEMO000001[\s\S]*HTML kérés indítás", main.Pubglb_log)
                    Dim sound = Scanner.SoundBytes()
                    Scanner.Scan(reader, "DEMO000002")
                    Scanner.Shows(reader, "Azonosítás / Identification", "Condition error!")
