@@ -502,10 +502,10 @@ Partial Public Class Form1
                 Cmb_ListOfQueries.Items.Clear()
                 ReDim Glb_Full_ParticipantsList(result.Length, 14)
                 If result.Length > 2 Then
-                    ' Records are "#"-separated and fields are ";"-separated. Record j lands in
-                    ' row j - 1, and only columns 1 to 4 and 14 are filled, so a record needs at
-                    ' least 15 fields.
-                    For j As Integer = 1 To result.Length
+                    ' Records are "#"-separated and fields are ";"-separated; the piece before the
+                    ' first "#" and after the last are skipped. Record j lands in row j - 1, and only
+                    ' columns 1 to 4 and 14 are filled, so a record needs at least 15 fields.
+                    For j As Integer = 1 To result.Length - 2
                         Dim result2 As String() = result(j).Split(";")
                         Glb_Full_ParticipantsList(j - 1, 1) = result2(1)
                         Glb_Full_ParticipantsList(j - 1, 2) = result2(2)
@@ -632,7 +632,7 @@ Partial Public Class Form1
 
         Dim InfoWorker As String
 
-        Dim szoveg As String 'HTML válasz változó
+        Dim szoveg As String = "" 'HTML válasz változó
         Dim WinDevID As String
         Dim WinDevNameMyDev As String
 
