@@ -758,7 +758,7 @@ Public Class QRPrint
                 Tickets.Show()
 
                 If GLB_DevicesFormPosition.X <> 0 And GLB_DevicesFormPosition.Y <> 0 Then
-                    Devices.Location = GLB_DevicesFormPosition
+                    Tickets.Location = GLB_DevicesFormPosition
                 End If
             Else
                 Tickets.Close()
@@ -816,7 +816,7 @@ Public Class QRPrint
         '--------------------- nyomtatási sablon ------------------
 
         Dim pen7_red = New Pen(rajzol_e)  'nyomtatási penna definíciók
-        pen7_red.Width = CType(Me.Width = 8, Single)
+        pen7_red.Width = 8
 
         Dim nyomtato_sor As Single = 0
         Dim seged_sor As Single = 0
@@ -1247,6 +1247,7 @@ Public Class QRPrint
 
                 G.Dispose()
                 bmp.Save("C:\tmp\" & Kiirando_str(1) & ".png", System.Drawing.Imaging.ImageFormat.Png)
+                bmp.Dispose()
             End If
 
 
@@ -1677,6 +1678,7 @@ Public Class QRPrint
 
             While textwidth > detailTextLayout.Width - 5 Or textHeight > detailTextLayout.Height - 1
                 FontSize -= 1
+                FontNew.Dispose()
                 FontNew = New Font(New FontFamily(fontName), FontSize, FontStyle)
 
                 stringFormat.Trimming = StringTrimming.None
@@ -1837,6 +1839,7 @@ Public Class QRPrint
                 PPD.ClientSize = New System.Drawing.Size(600, 600)
                 PPD.Document = glb_pd
                 PPD.ShowDialog()
+                PPD.Dispose()
 
             Else
                 glb_pd.Print()
