@@ -28,6 +28,7 @@ Module Module1
         counter = 0
         Dim cls As New ServerSession(listener)
         Dim newthread As New System.Threading.Thread(AddressOf cls.ProcessThread)
+        newthread.IsBackground = True
         newthread.Start()
     End Sub
     Private counter As Integer
@@ -62,6 +63,7 @@ Module Module1
             clientSocket = inClientSocket
             clNo = clineNo
             Dim ctThread As Thread = New Thread(AddressOf doChat)
+            ctThread.IsBackground = True
             ctThread.Start()
         End Sub
         Private Sub doChat()
@@ -103,6 +105,9 @@ Module Module1
                         System.Threading.Thread.Sleep(500)
                         clientSocket.Client.Disconnect(False)
 
+                    ElseIf clientSocket.Client.Poll(0, SelectMode.SelectRead) AndAlso clientSocket.Available = 0 Then
+                        ' Readable with nothing to read: the client has closed, so its "$" will not come.
+                        Exit While
                     End If
                 Catch ex As Exception
                     MsgBox("TCPHiba: " + ex.ToString())

@@ -32,6 +32,12 @@ Public Class SmallJobsTests
                        Next
                        Scanner.Shows(reader, "Azonosítás / Identification", "Anna Kovacs")
                    End Using
+                   ' A client that goes before its "$": the server closes its side too, and does not wait on it.
+                   Using dropped As New Net.Sockets.TcpClient(Net.Dns.GetHostName(), 8087) With {.ReceiveTimeout = 5000}
+                       dropped.GetStream().Write(Text.Encoding.ASCII.GetBytes("DEMO0"), 0, 5)
+                       dropped.Client.Shutdown(Net.Sockets.SocketShutdown.Send)
+                       Assert.Equal(0, dropped.GetStream().Read(New Byte(9) {}, 0, 10))
+                   End Using
                    Desk.Click(tcp.Button4)
                    Assert.Equal("Client Socket Program - Server close", tcp.Label1.Text)
                    ' Disconnect once more, with nothing connected: the error is shown and the program goes on.
