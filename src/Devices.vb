@@ -9,8 +9,8 @@ Public Class Devices
 
         For i = 0 To DGV1.Rows.Count - 1
 
-            ' Empty cells skip the check but are still joined below as empty entries.
-            If DGV1.Rows(i).Cells(1).Value <> Nothing Then
+            ' Only the blank new row skips the check; its empty entry is cut off after the loop.
+            If Not DGV1.Rows(i).IsNewRow Then
 
                 If DGV1.Rows(i).Cells(1).Value.ToString.Length < 2 Or DGV1.Rows(i).Cells(1).Value.ToString.Contains(",") Then
                     ' Any invalid row blocks the whole save. The loop still joins the rest.
