@@ -519,6 +519,8 @@ Partial Public Class Form1
             End If
 
         Catch ex As Exception
+            MsgBox("Hiba / Error: " & ex.Message)
+            Exit Sub
         End Try
 
         Try
