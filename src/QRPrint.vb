@@ -214,7 +214,9 @@ Public Class QRPrint
         ' The worker runs off the UI thread: the form is changed on its own thread.
         Invoke(Sub()
                    glb_folyamatID = 2
+                   Dim OldPicture = Me.PictureBox1.Image
                    Me.PictureBox1.Image = Image.FromFile("Connecting.gif")
+                   OldPicture.Dispose()
                End Sub)
 
         e.Result = DataUpload(args._link)  'adat beülővel indítás
@@ -360,7 +362,9 @@ Public Class QRPrint
 
                     Logolas("HTML lekérdezés sikertelen (internet hiba, stb.")
 
+                    Dim OldPicture = PictureBox1.Image
                     PictureBox1.Image = Image.FromFile("ConnectError.jpg")
+                    OldPicture.Dispose()
                 Else
                     glb_msgHeader = ("HIBA / ERROR")
                     glb_msg = "Hibás (egyéb)" & Environment.NewLine & "Próbálja újra vagy kérjen segítséget" & Environment.NewLine & Environment.NewLine & "Error" & Environment.NewLine & "Please ask assistance"
@@ -387,7 +391,9 @@ Public Class QRPrint
                         Logolas("HIBA - Eszköz nem engedélyezett ERR-015")
                     End If
 
+                    Dim OldPicture = PictureBox1.Image
                     PictureBox1.Image = Image.FromFile("QRerror.jpg")
+                    OldPicture.Dispose()
                     Try
                         My.Computer.Audio.Play(My.Resources.WrongQR, AudioPlayMode.Background)
                     Catch ex As Exception
@@ -497,7 +503,9 @@ Public Class QRPrint
         If glb_FunkcioAzonosito = 1 Or glb_FunkcioAzonosito = 2 Then 'Nyomtatás + admin nyomtatás funkciók
 
             If glb_folyamatID = 3 Then
+                Dim OldPicture = PictureBox1.Image
                 PictureBox1.Image = Image.FromFile("Printing.gif")
+                OldPicture.Dispose()
                 glb_folyamatID = 4
                 Logolas("Nyomtatáshoz feldolgozás")
 
@@ -594,7 +602,9 @@ Public Class QRPrint
                         Panel2.BackColor = System.Drawing.Color.Crimson
                     End If
 
+                    OldPicture = PictureBox1.Image
                     PictureBox1.Image = Image.FromFile("NoPrinting.jpg")
+                    OldPicture.Dispose()
 
                     Tmr_UjBeolvKesl.Interval = 3000
                     Tmr_UjBeolvKesl.Enabled = True   'új olvasás engedélyezése
@@ -631,7 +641,9 @@ Public Class QRPrint
                 If OnlineErtekek(9) = "" Then
                     Logolas("Feltétel teljesült")
                     Me.PictureBox2.Visible = True
+                    Dim OldPicture = Me.PictureBox2.Image
                     Me.PictureBox2.Image = Image.FromFile("CondOK.jpg")
+                    OldPicture?.Dispose()
                     If OnlineErtekek(11) = "" Then
                         glb_msg = "Feltétel teljesült / Condition OK" & Environment.NewLine & Environment.NewLine & Kiirando_str(2) & Environment.NewLine & Environment.NewLine & Kiirando_str(3) & Environment.NewLine & Environment.NewLine & Kiirando_str(4) & Environment.NewLine & Environment.NewLine & Kiirando_str(5) & Environment.NewLine & Environment.NewLine & Kiirando_str(6) & Environment.NewLine & Environment.NewLine & Kiirando_str(7) & Environment.NewLine & Environment.NewLine & Kiirando_str(8)
                         glb_HTMLmsg = "Feltétel teljesült / Condition OK</BR> </BR>" & Kiirando_str(8)
@@ -650,7 +662,9 @@ Public Class QRPrint
                     End If
 
                     Me.PictureBox2.Visible = True
+                    Dim OldPicture = Me.PictureBox2.Image
                     Me.PictureBox2.Image = Image.FromFile("CondError.jpg")
+                    OldPicture?.Dispose()
                 End If
 
                 Tmr_UjBeolvKesl.Interval = 1000
@@ -991,7 +1005,9 @@ Public Class QRPrint
 
             If ConfigFilenev2.Length > 5 Then
                 If File.Exists(ConfigFilenev2) Then
-                    ev.Graphics.DrawImage(Image.FromFile(ConfigFilenev2), myrectangleTicket1)
+                    Using TicketImage = Image.FromFile(ConfigFilenev2)
+                        ev.Graphics.DrawImage(TicketImage, myrectangleTicket1)
+                    End Using
                     Dim myrectangleQR1 As Rectangle = New Rectangle(myrectangleTicket1.X + myrectangleTicket1.Width - 65, myrectangleTicket1.Y + myrectangleTicket1.Height - 78, 60, 60)  'QR code a kép jobalsó sarkában
                     ev.Graphics.DrawImage(QrCodeImgControl1.Image, myrectangleQR1)
                 Else
@@ -1002,7 +1018,9 @@ Public Class QRPrint
             'ticket2
             If ConfigFilenev3.Length > 5 Then
                 If File.Exists(ConfigFilenev3) Then
-                    ev.Graphics.DrawImage(Image.FromFile(ConfigFilenev3), myrectangleTicket2)
+                    Using TicketImage = Image.FromFile(ConfigFilenev3)
+                        ev.Graphics.DrawImage(TicketImage, myrectangleTicket2)
+                    End Using
                     Dim myrectangleQR2 As Rectangle = New Rectangle(myrectangleTicket2.X + myrectangleTicket2.Width - 65, myrectangleTicket2.Y + myrectangleTicket2.Height - 78, 60, 60)  'QR code a kép jobalsó sarkában
                     ev.Graphics.DrawImage(QrCodeImgControl1.Image, myrectangleQR2)
                 Else
@@ -1013,7 +1031,9 @@ Public Class QRPrint
             'ticket3
             If ConfigFilenev4.Length > 5 Then
                 If File.Exists(ConfigFilenev4) Then
-                    ev.Graphics.DrawImage(Image.FromFile(ConfigFilenev4), myrectangleTicket5)
+                    Using TicketImage = Image.FromFile(ConfigFilenev4)
+                        ev.Graphics.DrawImage(TicketImage, myrectangleTicket5)
+                    End Using
                     Dim myrectangleQR3 As Rectangle = New Rectangle(myrectangleTicket5.X + myrectangleTicket5.Width - 65, myrectangleTicket5.Y + myrectangleTicket5.Height - 78, 60, 60)  'QR code a kép jobalsó sarkában
                     ev.Graphics.DrawImage(QrCodeImgControl1.Image, myrectangleQR3)
                 Else
@@ -1024,7 +1044,9 @@ Public Class QRPrint
             'ticket4
             If ConfigFilenev5.Length > 5 Then
                 If File.Exists(ConfigFilenev5) Then
-                    ev.Graphics.DrawImage(Image.FromFile(ConfigFilenev5), myrectangleTicket6)
+                    Using TicketImage = Image.FromFile(ConfigFilenev5)
+                        ev.Graphics.DrawImage(TicketImage, myrectangleTicket6)
+                    End Using
                     Dim myrectangleQR4 As Rectangle = New Rectangle(myrectangleTicket6.X + myrectangleTicket6.Width - 65, myrectangleTicket6.Y + myrectangleTicket6.Height - 78, 60, 60)  'QR code a kép jobalsó sarkában
                     ev.Graphics.DrawImage(QrCodeImgControl1.Image, myrectangleQR4)
                 Else
@@ -1035,7 +1057,9 @@ Public Class QRPrint
             'ticket5
             If ConfigFilenev6.Length > 5 Then
                 If File.Exists(ConfigFilenev6) Then
-                    ev.Graphics.DrawImage(Image.FromFile(ConfigFilenev6), myrectangleTicket3)
+                    Using TicketImage = Image.FromFile(ConfigFilenev6)
+                        ev.Graphics.DrawImage(TicketImage, myrectangleTicket3)
+                    End Using
                     Dim myrectangleQR5 As Rectangle = New Rectangle(myrectangleTicket3.X + myrectangleTicket3.Width - 65, myrectangleTicket3.Y + myrectangleTicket3.Height - 78, 60, 60)  'QR code a kép jobalsó sarkában
                     ev.Graphics.DrawImage(QrCodeImgControl1.Image, myrectangleQR5)
                 Else
@@ -1046,7 +1070,9 @@ Public Class QRPrint
             'ticket6
             If ConfigFilenev7.Length > 5 Then
                 If File.Exists(ConfigFilenev7) Then
-                    ev.Graphics.DrawImage(Image.FromFile(ConfigFilenev7), myrectangleTicket4)
+                    Using TicketImage = Image.FromFile(ConfigFilenev7)
+                        ev.Graphics.DrawImage(TicketImage, myrectangleTicket4)
+                    End Using
                     Dim myrectangleQR6 As Rectangle = New Rectangle(myrectangleTicket4.X + myrectangleTicket4.Width - 65, myrectangleTicket4.Y + myrectangleTicket4.Height - 78, 60, 60)  'QR code a kép jobalsó sarkában
                     ev.Graphics.DrawImage(QrCodeImgControl1.Image, myrectangleQR6)
                 Else
@@ -1353,7 +1379,9 @@ Public Class QRPrint
                     Dim ConfigFilenev As String
                     ConfigFilenev = Form1.Lbl_TicketFolder.Text + "\" + textbox_cont
                     If File.Exists(ConfigFilenev) Then
-                        ev.Graphics.DrawImage(Image.FromFile(ConfigFilenev), myrectangle_teljes)
+                        Using TicketImage = Image.FromFile(ConfigFilenev)
+                            ev.Graphics.DrawImage(TicketImage, myrectangle_teljes)
+                        End Using
                     End If
                 End If
             End If
@@ -1471,7 +1499,9 @@ Public Class QRPrint
                             If nyomtatas(i3 + 1, 18) = "True" Then 'forgatás?
                                 ev.Graphics.RotateTransform(180)
                             End If
-                            ev.Graphics.DrawImage(Image.FromFile(ConfigFilenev), myrectangle_akt2)
+                            Using TicketImage = Image.FromFile(ConfigFilenev)
+                                ev.Graphics.DrawImage(TicketImage, myrectangle_akt2)
+                            End Using
                             If nyomtatas(i3 + 1, 18) = "True" Then 'forgatás?
                                 ev.Graphics.RotateTransform(180)
                             End If
@@ -1487,7 +1517,9 @@ Public Class QRPrint
                             If nyomtatas(i3 + 1, 18) = "True" Then 'forgatás?
                                 ev.Graphics.RotateTransform(180)
                             End If
-                            ev.Graphics.DrawImage(Image.FromFile(ConfigFilenev), myrectangle_akt2)
+                            Using TicketImage = Image.FromFile(ConfigFilenev)
+                                ev.Graphics.DrawImage(TicketImage, myrectangle_akt2)
+                            End Using
                             If nyomtatas(i3 + 1, 18) = "True" Then 'forgatás?
                                 ev.Graphics.RotateTransform(180)
                             End If
@@ -1520,7 +1552,9 @@ Public Class QRPrint
                         Dim ConfigFilenev As String
                         ConfigFilenev = Form1.Lbl_TicketFolder.Text + "\" + textbox_cont
                         If File.Exists(ConfigFilenev) Then
-                            G.DrawImage(Image.FromFile(ConfigFilenev), myrectangle_teljes)
+                            Using TicketImage = Image.FromFile(ConfigFilenev)
+                                G.DrawImage(TicketImage, myrectangle_teljes)
+                            End Using
                         End If
                     End If
                 End If
@@ -1614,7 +1648,9 @@ Public Class QRPrint
                             Dim ConfigFilenev As String
                             ConfigFilenev = Form1.Lbl_TicketFolder.Text + "\" + textbox_cont
                             If File.Exists(ConfigFilenev) Then
-                                G.DrawImage(Image.FromFile(ConfigFilenev), myrectangle_akt3)
+                                Using TicketImage = Image.FromFile(ConfigFilenev)
+                                    G.DrawImage(TicketImage, myrectangle_akt3)
+                                End Using
                             End If
                         End If
 
@@ -1780,7 +1816,9 @@ Public Class QRPrint
         Logolas("Várakozás az új beolvasásra....")
 
 
+        Dim OldPicture = PictureBox1.Image
         PictureBox1.Image = Image.FromFile("Scanning.gif")
+        OldPicture.Dispose()
 
         If Form1.glb_KeyboardHook_enabled = 0 Then
             Me.Select()
