@@ -214,9 +214,7 @@ Public Class QRPrint
         ' The worker runs off the UI thread: the form is changed on its own thread.
         Invoke(Sub()
                    glb_folyamatID = 2
-                   Dim OldPicture = Me.PictureBox1.Image
-                   Me.PictureBox1.Image = Image.FromFile("Connecting.gif")
-                   OldPicture.Dispose()
+                   ShowPicture(PictureBox1, "Connecting.gif")
                End Sub)
 
         e.Result = DataUpload(args._link)  'adat beülővel indítás
@@ -362,9 +360,7 @@ Public Class QRPrint
 
                     Logolas("HTML lekérdezés sikertelen (internet hiba, stb.")
 
-                    Dim OldPicture = PictureBox1.Image
-                    PictureBox1.Image = Image.FromFile("ConnectError.jpg")
-                    OldPicture.Dispose()
+                    ShowPicture(PictureBox1, "ConnectError.jpg")
                 Else
                     glb_msgHeader = ("HIBA / ERROR")
                     glb_msg = "Hibás (egyéb)" & Environment.NewLine & "Próbálja újra vagy kérjen segítséget" & Environment.NewLine & Environment.NewLine & "Error" & Environment.NewLine & "Please ask assistance"
@@ -391,9 +387,7 @@ Public Class QRPrint
                         Logolas("HIBA - Eszköz nem engedélyezett ERR-015")
                     End If
 
-                    Dim OldPicture = PictureBox1.Image
-                    PictureBox1.Image = Image.FromFile("QRerror.jpg")
-                    OldPicture.Dispose()
+                    ShowPicture(PictureBox1, "QRerror.jpg")
                     Try
                         My.Computer.Audio.Play(My.Resources.WrongQR, AudioPlayMode.Background)
                     Catch ex As Exception
@@ -503,9 +497,7 @@ Public Class QRPrint
         If glb_FunkcioAzonosito = 1 Or glb_FunkcioAzonosito = 2 Then 'Nyomtatás + admin nyomtatás funkciók
 
             If glb_folyamatID = 3 Then
-                Dim OldPicture = PictureBox1.Image
-                PictureBox1.Image = Image.FromFile("Printing.gif")
-                OldPicture.Dispose()
+                ShowPicture(PictureBox1, "Printing.gif")
                 glb_folyamatID = 4
                 Logolas("Nyomtatáshoz feldolgozás")
 
@@ -602,9 +594,7 @@ Public Class QRPrint
                         Panel2.BackColor = System.Drawing.Color.Crimson
                     End If
 
-                    OldPicture = PictureBox1.Image
-                    PictureBox1.Image = Image.FromFile("NoPrinting.jpg")
-                    OldPicture.Dispose()
+                    ShowPicture(PictureBox1, "NoPrinting.jpg")
 
                     Tmr_UjBeolvKesl.Interval = 3000
                     Tmr_UjBeolvKesl.Enabled = True   'új olvasás engedélyezése
@@ -641,9 +631,7 @@ Public Class QRPrint
                 If OnlineErtekek(9) = "" Then
                     Logolas("Feltétel teljesült")
                     Me.PictureBox2.Visible = True
-                    Dim OldPicture = Me.PictureBox2.Image
-                    Me.PictureBox2.Image = Image.FromFile("CondOK.jpg")
-                    OldPicture?.Dispose()
+                    ShowPicture(PictureBox2, "CondOK.jpg")
                     If OnlineErtekek(11) = "" Then
                         glb_msg = "Feltétel teljesült / Condition OK" & Environment.NewLine & Environment.NewLine & Kiirando_str(2) & Environment.NewLine & Environment.NewLine & Kiirando_str(3) & Environment.NewLine & Environment.NewLine & Kiirando_str(4) & Environment.NewLine & Environment.NewLine & Kiirando_str(5) & Environment.NewLine & Environment.NewLine & Kiirando_str(6) & Environment.NewLine & Environment.NewLine & Kiirando_str(7) & Environment.NewLine & Environment.NewLine & Kiirando_str(8)
                         glb_HTMLmsg = "Feltétel teljesült / Condition OK</BR> </BR>" & Kiirando_str(8)
@@ -662,9 +650,7 @@ Public Class QRPrint
                     End If
 
                     Me.PictureBox2.Visible = True
-                    Dim OldPicture = Me.PictureBox2.Image
-                    Me.PictureBox2.Image = Image.FromFile("CondError.jpg")
-                    OldPicture?.Dispose()
+                    ShowPicture(PictureBox2, "CondError.jpg")
                 End If
 
                 Tmr_UjBeolvKesl.Interval = 1000
@@ -1751,6 +1737,13 @@ Public Class QRPrint
         Tmr_UjBeolvKesl.Enabled = True   'újra olvasás engedélyezése
     End Sub
 
+    ' Shows the picture file in the box and releases the picture that it replaces.
+    Private Sub ShowPicture(box As PictureBox, fileName As String)
+        Dim OldPicture = box.Image
+        box.Image = Image.FromFile(fileName)
+        OldPicture?.Dispose()
+    End Sub
+
     Sub Logolas(text As String)
         ' Off the UI thread (DataUpload in the worker) Form1 would name another thread's instance.
         If InvokeRequired Then
@@ -1816,9 +1809,7 @@ Public Class QRPrint
         Logolas("Várakozás az új beolvasásra....")
 
 
-        Dim OldPicture = PictureBox1.Image
-        PictureBox1.Image = Image.FromFile("Scanning.gif")
-        OldPicture.Dispose()
+        ShowPicture(PictureBox1, "Scanning.gif")
 
         If Form1.glb_KeyboardHook_enabled = 0 Then
             Me.Select()
