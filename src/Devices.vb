@@ -5,7 +5,7 @@ Public Class Devices
     Private Sub Btn_DevicesStore_Click(sender As Object, e As EventArgs) Handles Btn_DevicesStore.Click
 
         Dim TextEntrys As String = ""
-        Dim TextZ As Integer = 1
+        Dim Ervenyes As Integer = 1
 
         For i = 0 To DGV1.Rows.Count - 1
 
@@ -14,7 +14,7 @@ Public Class Devices
 
                 If DGV1.Rows(i).Cells(1).Value.ToString.Length < 2 Or DGV1.Rows(i).Cells(1).Value.ToString.Contains(",") Then
                     ' Any invalid row blocks the whole save. The loop still joins the rest.
-                    TextZ = 0
+                    Ervenyes = 0
                 End If
 
             End If
@@ -37,7 +37,7 @@ Public Class Devices
             TextEntrys = "---"
         End If
 
-        If TextZ = 1 Then
+        If Ervenyes = 1 Then
 
             QRPrint.glb_olvTiltasEszkozBeolvMiatt = 0
 
@@ -65,15 +65,15 @@ Public Class Devices
 
             If GLB_DevicesTExt.Contains(",") Then
 
-                Dim co = GLB_DevicesTExt.Split(",")
+                Dim eszkozok = GLB_DevicesTExt.Split(",")
 
-                For i = 0 To co.Length - 1
+                For i = 0 To eszkozok.Length - 1
                     ' Entries shorter than two characters are dropped, which leaves gaps in the
                     ' numbering.
-                    If co(i).Length > 1 Then
+                    If eszkozok(i).Length > 1 Then
                         Dim newRow As Integer = DGV1.Rows.Add()
                         DGV1.Rows(newRow).Cells(0).Value = i + 1
-                        DGV1.Rows(newRow).Cells(1).Value = co(i)
+                        DGV1.Rows(newRow).Cells(1).Value = eszkozok(i)
                     End If
                 Next
 

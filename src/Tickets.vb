@@ -2,7 +2,7 @@ Public Class Tickets
     Public GLB_TicketsTExt As String
     Private TicketHystory As String
     Private ValasztottJegy As Integer
-    Dim b(30, 4) As String
+    Dim JegyTabla(30, 4) As String
     Private FelhasznalandoJegyek As Integer
     Dim Jegyekszama As Integer
     Dim Gepnev As String
@@ -21,7 +21,7 @@ Public Class Tickets
     Sub JegyekBetolt()
         ' ha a glb_ticketsText -ben van tartalom,
         ' akkor be kell módosítani a beolvasott sztring alapján a gombokat, textboxot és adatokat
-        'az b tömbben tároljuk a mezőket és gombokat pl. 1;4
+        'a JegyTabla tömbben tároljuk a mezőket és gombokat pl. 1;4
 
         ' jegyelőzmény feltöltése ha van
 
@@ -32,24 +32,24 @@ Public Class Tickets
             ' history is added back.
             Dgw1.Rows.Clear()
             If TicketHystory.Contains("$") Then
-                Dim honapok() As String = TicketHystory.Split("$")
-                Dim napok() As String
+                Dim bejegyzesek() As String = TicketHystory.Split("$")
+                Dim mezok() As String
 
-                For i As Integer = 0 To honapok.Length - 1
-                    If honapok(i).Contains("@") Then
+                For i As Integer = 0 To bejegyzesek.Length - 1
+                    If bejegyzesek(i).Contains("@") Then
 
-                        napok = honapok(i).Split("@")
+                        mezok = bejegyzesek(i).Split("@")
 
                         Dgw1.Rows.Add()
                         ' Row index follows the split index, so it lines up only while every
                         ' earlier piece holds "@". The trailing "$" leaves an empty last piece
                         ' that is skipped.
-                        Dgw1.Rows(i).Cells(0).Value = napok(0)
+                        Dgw1.Rows(i).Cells(0).Value = mezok(0)
                         ' Each entry is time@device@type@tickets; the ticket text goes to Data and
                         ' the type (st or mod) to Type.
-                        Dgw1.Rows(i).Cells(1).Value = napok(3)
-                        Dgw1.Rows(i).Cells(2).Value = napok(1)
-                        Dgw1.Rows(i).Cells(3).Value = napok(2)
+                        Dgw1.Rows(i).Cells(1).Value = mezok(3)
+                        Dgw1.Rows(i).Cells(2).Value = mezok(1)
+                        Dgw1.Rows(i).Cells(3).Value = mezok(2)
 
                     End If
                 Next
@@ -88,9 +88,9 @@ Public Class Tickets
                         Dim Reszek() As String = jegyek(m).Split(";")
                         ' Rows start at 1 so row N matches Btn_TicketN and ValasztottJegy; row 0
                         ' is not read back.
-                        b(m + 1, 0) = m
-                        b(m + 1, 1) = Reszek(0)
-                        b(m + 1, 2) = Reszek(1)
+                        JegyTabla(m + 1, 0) = m
+                        JegyTabla(m + 1, 1) = Reszek(0)
+                        JegyTabla(m + 1, 2) = Reszek(1)
                     End If
                     Jegyekszama = m
                 Next
@@ -103,20 +103,20 @@ Public Class Tickets
             ' Only the first four entries get a button.
             If Jegyekszama > 0 Then
                 Btn_Ticket1.Visible = True
-                Btn_Ticket1.Text = b(1, 1) & ": " & b(1, 2) & "db"
+                Btn_Ticket1.Text = JegyTabla(1, 1) & ": " & JegyTabla(1, 2) & "db"
 
             End If
             If Jegyekszama > 1 Then
                 Btn_Ticket2.Visible = True
-                Btn_Ticket2.Text = b(2, 1) & ": " & b(2, 2) & "db"
+                Btn_Ticket2.Text = JegyTabla(2, 1) & ": " & JegyTabla(2, 2) & "db"
             End If
             If Jegyekszama > 2 Then
                 Btn_Ticket3.Visible = True
-                Btn_Ticket3.Text = b(3, 1) & ": " & b(3, 2) & "db"
+                Btn_Ticket3.Text = JegyTabla(3, 1) & ": " & JegyTabla(3, 2) & "db"
             End If
             If Jegyekszama > 3 Then
                 Btn_Ticket4.Visible = True
-                Btn_Ticket4.Text = b(4, 1) & ": " & b(4, 2) & "db"
+                Btn_Ticket4.Text = JegyTabla(4, 1) & ": " & JegyTabla(4, 2) & "db"
             End If
         End If
 
@@ -126,8 +126,8 @@ Public Class Tickets
         ValasztottJegy = 1
         FelhasznalandoJegyek = 0
         Lbl_felhasznalandoJegy.Text = FelhasznalandoJegyek
-        Lbl_valasztottJegy.Text = b(1, 1)
-        Lbl_elerhetoJegy.Text = b(1, 2)
+        Lbl_valasztottJegy.Text = JegyTabla(1, 1)
+        Lbl_elerhetoJegy.Text = JegyTabla(1, 2)
         Grp_Felhasznal.Visible = True
         Btn_Ticket1.BackColor = Color.LightGreen
         Btn_Ticket2.BackColor = Color.LightGray
@@ -139,8 +139,8 @@ Public Class Tickets
         ValasztottJegy = 2
         FelhasznalandoJegyek = 0
         Lbl_felhasznalandoJegy.Text = FelhasznalandoJegyek
-        Lbl_valasztottJegy.Text = b(2, 1)
-        Lbl_elerhetoJegy.Text = b(2, 2)
+        Lbl_valasztottJegy.Text = JegyTabla(2, 1)
+        Lbl_elerhetoJegy.Text = JegyTabla(2, 2)
         Grp_Felhasznal.Visible = True
         Btn_Ticket2.BackColor = Color.LightGreen
         Btn_Ticket1.BackColor = Color.LightGray
@@ -152,8 +152,8 @@ Public Class Tickets
         ValasztottJegy = 3
         FelhasznalandoJegyek = 0
         Lbl_felhasznalandoJegy.Text = FelhasznalandoJegyek
-        Lbl_valasztottJegy.Text = b(3, 1)
-        Lbl_elerhetoJegy.Text = b(3, 2)
+        Lbl_valasztottJegy.Text = JegyTabla(3, 1)
+        Lbl_elerhetoJegy.Text = JegyTabla(3, 2)
         Grp_Felhasznal.Visible = True
         Btn_Ticket3.BackColor = Color.LightGreen
         Btn_Ticket2.BackColor = Color.LightGray
@@ -165,8 +165,8 @@ Public Class Tickets
         ValasztottJegy = 4
         FelhasznalandoJegyek = 0
         Lbl_felhasznalandoJegy.Text = FelhasznalandoJegyek
-        Lbl_valasztottJegy.Text = b(4, 1)
-        Lbl_elerhetoJegy.Text = b(4, 2)
+        Lbl_valasztottJegy.Text = JegyTabla(4, 1)
+        Lbl_elerhetoJegy.Text = JegyTabla(4, 2)
         Grp_Felhasznal.Visible = True
         Btn_Ticket4.BackColor = Color.LightGreen
         Btn_Ticket2.BackColor = Color.LightGray
@@ -206,21 +206,21 @@ Public Class Tickets
     End Sub
 
     Private Sub Btn_Felhasznal_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_Felhasznal.Click
-        ' ha van felhasználandó jegy akkkor csökkenünk kell a sztring és a b tömb alapján
+        ' ha van felhasználandó jegy akkkor csökkenünk kell a sztring és a JegyTabla tömb alapján
         If FelhasznalandoJegyek > 0 Then
             ' The available count is read back from the label set by the ticket button click, not
-            ' from b.
-            Dim mutat As Integer = Lbl_elerhetoJegy.Text
+            ' from JegyTabla.
+            Dim elerheto As Integer = Lbl_elerhetoJegy.Text
             ' For example 5 available and 3 chosen stores 2 for the selected type.
-            Dim uj_ertek As Integer = mutat - FelhasznalandoJegyek
+            Dim uj_ertek As Integer = elerheto - FelhasznalandoJegyek
 
-            b(ValasztottJegy, 2) = uj_ertek
+            JegyTabla(ValasztottJegy, 2) = uj_ertek
 
             TextBox1.Text = ""
             ' Rebuilds every entry in order with a trailing "|", so the next JegyekBetolt counts
             ' the same number of entries.
             For i As Integer = 1 To Jegyekszama
-                TextBox1.Text = TextBox1.Text & b(i, 1) & ";" & b(i, 2) & "|"
+                TextBox1.Text = TextBox1.Text & JegyTabla(i, 1) & ";" & JegyTabla(i, 2) & "|"
                 ' Only the value after the last pass, the full rebuilt string, is what gets logged
                 ' and sent.
                 GLB_TicketsTExt = TextBox1.Text
