@@ -815,8 +815,8 @@ Public Class QRPrint
 
         '--------------------- nyomtatási sablon ------------------
 
-        Dim pen7_red = New Pen(rajzol_e)  'nyomtatási penna definíciók
-        pen7_red.Width = 8
+        Dim keret_toll = New Pen(rajzol_e)  'nyomtatási penna definíciók
+        keret_toll.Width = 8
 
         Dim nyomtato_sor As Single = 0
         Dim seged_sor As Single = 0
@@ -1135,28 +1135,28 @@ Public Class QRPrint
             ev.Graphics.TranslateTransform(600, -153)
             ev.Graphics.RotateTransform(90)
 
-            pen7_red.LineJoin = Drawing2D.LineJoin.Bevel
+            keret_toll.LineJoin = Drawing2D.LineJoin.Bevel
 
             'baloldal, és jogosultságok csoportjai
 
             'Body
             Dim rectbody As New Rectangle(szeles - magas - margin * 1, fejlec, magas, fehermag) '392 mag
-            ev.Graphics.DrawRectangle(pen7_red, rectbody)
+            ev.Graphics.DrawRectangle(keret_toll, rectbody)
 
             Dim rectcsopnev As New Rectangle(szeles - magas - margin * 1, fejlec + 120, magas, 50)
-            ev.Graphics.DrawRectangle(pen7_red, rectcsopnev)
+            ev.Graphics.DrawRectangle(keret_toll, rectcsopnev)
 
             Dim rectEvent As New Rectangle(szeles - magas - margin * 1, fejlec + 180, magas, 50)
-            ev.Graphics.DrawRectangle(pen7_red, rectEvent)
+            ev.Graphics.DrawRectangle(keret_toll, rectEvent)
 
             Dim rectQR As New Rectangle(szeles - margin - magas / 2 - 30, fejlec + 240, 60, 60)
             ev.Graphics.DrawImage(QrCodeImgControl1.Image, rectQR)         'teszt
 
             Dim rectlabel1 As New Rectangle(szeles - magas - margin * 1, fejlec + 300, magas, 20)
-            ev.Graphics.DrawRectangle(pen7_red, rectlabel1)
+            ev.Graphics.DrawRectangle(keret_toll, rectlabel1)
 
             Dim rectlabel2 As New Rectangle(szeles - magas - margin * 1, fejlec + 375, magas, 20)
-            ev.Graphics.DrawRectangle(pen7_red, rectlabel2)
+            ev.Graphics.DrawRectangle(keret_toll, rectlabel2)
 
             '0 = név
             '1 = csopnev
@@ -1196,22 +1196,22 @@ Public Class QRPrint
             '_________________________________________ JOBB OLDAL
 
             Dim rectbody2 As New Rectangle(szeles + margin, fejlec, magas, fehermag) '392 mag
-            ev.Graphics.DrawRectangle(pen7_red, rectbody2)
+            ev.Graphics.DrawRectangle(keret_toll, rectbody2)
 
             Dim rectcsopnev2 As New Rectangle(szeles + margin, fejlec + 120, magas, 50)
-            ev.Graphics.DrawRectangle(pen7_red, rectcsopnev2)
+            ev.Graphics.DrawRectangle(keret_toll, rectcsopnev2)
 
             Dim rectEvent2 As New Rectangle(szeles + margin, fejlec + 180, magas, 50)
-            ev.Graphics.DrawRectangle(pen7_red, rectEvent2)
+            ev.Graphics.DrawRectangle(keret_toll, rectEvent2)
 
             Dim rectQR2 As New Rectangle(szeles + margin + magas / 2 - 30, fejlec + 240, 60, 60)
             ev.Graphics.DrawImage(QrCodeImgControl1.Image, rectQR2)         'teszt
 
             Dim rectlabel3 As New Rectangle(szeles + margin, fejlec + 300, magas, 20)
-            ev.Graphics.DrawRectangle(pen7_red, rectlabel3)
+            ev.Graphics.DrawRectangle(keret_toll, rectlabel3)
 
             Dim rectlabel4 As New Rectangle(szeles + margin, fejlec + 375, magas, 20)
-            ev.Graphics.DrawRectangle(pen7_red, rectlabel4)
+            ev.Graphics.DrawRectangle(keret_toll, rectlabel4)
 
             textbox_cont = Kiirando_str(2)
             ev.Graphics.DrawString(textbox_cont, defaultFont2b_new, Brushes.Black, rectcsopnev2, centeralign_elol)
@@ -1266,22 +1266,22 @@ Public Class QRPrint
         End If
 
 
-        Dim tollEngedely As Integer = 1
+        Dim nyomtatasEngedely As Integer = 1
 
         If Glb_TeljesListaNyomtatas = 1 Then
 
             If IO.File.Exists("C:\tmp\ActBadges\" & Kiirando_str(1) & ".png") Then 'ha már legyárartt, akkor nyomtatási engedély beállítása
-                tollEngedely = 0
+                nyomtatasEngedely = 0
                 If Form1.Chk_FullList_WriteExist.Checked Then
-                    tollEngedely = 1
+                    nyomtatasEngedely = 1
                 End If
             Else
-                tollEngedely = 1
+                nyomtatasEngedely = 1
             End If
 
         End If
 
-        If sablon_azon = 10 And tollEngedely = 1 Then        'Teljes lista nyomtatása saját
+        If sablon_azon = 10 And nyomtatasEngedely = 1 Then        'Teljes lista nyomtatása saját
 
             Dim centeralign As New StringFormat
             centeralign.Alignment = StringAlignment.Center
@@ -1309,17 +1309,17 @@ Public Class QRPrint
             Dim fejlec() As String
             fejlec = txtsor.Split(";")
 
-            Dim fejlec_approttform As String
+            Dim fejlec_forgatott As String
             Dim fejlec_left As Integer
             Dim fejlec_top As Integer
 
-            fejlec_approttform = fejlec(1)
+            fejlec_forgatott = fejlec(1)
             fejlec_left = CInt(fejlec(2)) 'left value
             fejlec_top = CInt(fejlec(3))
 
             ev.Graphics.TranslateTransform(fejlec_left, fejlec_top)
 
-            If fejlec_approttform = "True" Then
+            If fejlec_forgatott = "True" Then
                 ev.Graphics.RotateTransform(90)
             End If
 
@@ -1335,9 +1335,9 @@ Public Class QRPrint
                 txtsor = sor.ReadLine()
                 Dim tomb As String()
                 tomb = txtsor.Split(";")
-                Dim tollvizsgal As Integer
-                For tollvizsgal = 0 To 19 Step 1
-                    nyomtatas(i3, tollvizsgal) = tomb(tollvizsgal)
+                Dim oszlop As Integer
+                For oszlop = 0 To 19 Step 1
+                    nyomtatas(i3, oszlop) = tomb(oszlop)
                 Next
             Next
 
@@ -1356,7 +1356,7 @@ Public Class QRPrint
             Dim Azonositover_szel As Integer
             Azonositover_szel = panel_width
             Dim myrectangle_teljes As Rectangle = New Rectangle(left_mm, up_mm, panel_width, panel_height)
-            ev.Graphics.DrawRectangle(pen7_red, myrectangle_teljes)
+            ev.Graphics.DrawRectangle(keret_toll, myrectangle_teljes)
 
             'ticket kép rárajzolása oszlop = 10
             If Not nyomtatas(0, 10) = "" And Not nyomtatas(0, 14) = "" Then
@@ -1424,7 +1424,7 @@ Public Class QRPrint
                 Dim Tsablon_kitoltes_y_mm As Integer = up_mm
 
                 Dim myrectangle_akt2 As Rectangle = New Rectangle(Tsablon_kitoltes_x_mm, Tsablon_kitoltes_y_mm, panel_width, panel_height)
-                ev.Graphics.DrawRectangle(pen7_red, myrectangle_akt2)
+                ev.Graphics.DrawRectangle(keret_toll, myrectangle_akt2)
 
                 If nyomtatas(i3 + 1, 0) = "System.Windows.Forms.Label" Then
 
@@ -1528,7 +1528,7 @@ Public Class QRPrint
 
 
                 Dim myrectangle_teljes2 As Rectangle = New Rectangle(0, 0, panel_width, panel_height)
-                G.DrawRectangle(pen7_red, myrectangle_teljes2)
+                G.DrawRectangle(keret_toll, myrectangle_teljes2)
 
 
                 'ticket kép rárajzolása oszlop = 10
@@ -1591,7 +1591,7 @@ Public Class QRPrint
                     Dim Tsablon_kitoltes_y_mm As Integer = up_mm
 
                     Dim myrectangle_akt3 As Rectangle = New Rectangle(Tsablon_kitoltes_x_mm, Tsablon_kitoltes_y_mm, panel_width, panel_height)
-                    G.DrawRectangle(pen7_red, myrectangle_akt3)
+                    G.DrawRectangle(keret_toll, myrectangle_akt3)
 
                     If nyomtatas(i3 + 1, 0) = "System.Windows.Forms.Label" Then
 
