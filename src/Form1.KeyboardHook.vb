@@ -4,7 +4,7 @@ Partial Class Form1
     Inherits System.Windows.Forms.Form
 
     Public glb_KeyboardHook_enabled As Integer
-    Public glb_hooekReading_enabled As Integer
+    Public glb_hookReading_enabled As Integer
     Public glb_HookCodeStarted As Integer
     Public glb_Hook_Code As String
 
@@ -51,7 +51,7 @@ Partial Class Form1
         glb_Hook_Code = ""
         glb_HookCodeStarted = 0
         glb_KeyboardHook_enabled = 1
-        glb_hooekReading_enabled = 1
+        glb_hookReading_enabled = 1
         Btn_KeyboardHookON.Enabled = False
         Btn_KeyboardHookOFF.Enabled = True
     End Sub
@@ -61,7 +61,7 @@ Partial Class Form1
         glb_HookHandle = IntPtr.Zero
         glb_HookProc = Nothing
         glb_KeyboardHook_enabled = 0
-        glb_hooekReading_enabled = 0
+        glb_hookReading_enabled = 0
         Tmr_hookNewReadSafety.Enabled = False
         Tmr_hookNewReadSafety2.Enabled = False
         Btn_KeyboardHookON.Enabled = True
@@ -73,11 +73,11 @@ Partial Class Form1
     ''' reader. Every key goes on to the other programs.
     ''' </summary>
     Private Function KeyboardHookProc(nCode As Integer, wParam As IntPtr, lParam As IntPtr) As IntPtr
-        If nCode >= 0 AndAlso wParam.ToInt32() = WM_KEYDOWN AndAlso glb_hooekReading_enabled = 1 Then
+        If nCode >= 0 AndAlso wParam.ToInt32() = WM_KEYDOWN AndAlso glb_hookReading_enabled = 1 Then
             Dim vkCode As Integer = Marshal.ReadInt32(lParam)
             If vkCode = Keys.Enter Then
                 If glb_HookCodeStarted = 1 Then
-                    glb_hooekReading_enabled = 0
+                    glb_hookReading_enabled = 0
                     Tmr_hookNewReadSafety2.Enabled = False
                     QRPrint.glb_QRCode = glb_Hook_Code
                     QRPrint.Logolas("Háttér olvasás, érzékelt QR kód: " & glb_Hook_Code)
@@ -103,10 +103,10 @@ Partial Class Form1
     Private Sub Tmr_hookNewReadSafety_Tick(sender As Object, e As EventArgs) Handles Tmr_hookNewReadSafety.Tick
         'Ha a QR olvasó nem engedte újra az olvasást
         Tmr_hookNewReadSafety.Enabled = False
-        If glb_KeyboardHook_enabled = 1 And glb_hooekReading_enabled = 0 Then
+        If glb_KeyboardHook_enabled = 1 And glb_hookReading_enabled = 0 Then
             glb_Hook_Code = ""
             glb_HookCodeStarted = 0
-            glb_hooekReading_enabled = 1
+            glb_hookReading_enabled = 1
         End If
     End Sub
 

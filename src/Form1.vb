@@ -30,7 +30,7 @@ Partial Public Class Form1
     Public Glb_lastQuerytime As String
 
     Public glb_WebcamStarted As Integer
-    Public glb_sUotput As String
+    Public glb_sOutput As String
 
     Private GLB_WebserverLinkPinghez As String
     Private GLB_PingUzenet As String
@@ -710,7 +710,7 @@ Partial Public Class Form1
         kamera.StartInfo.CreateNoWindow = True
         kamera.Start()
         Do While Not kamera.StandardOutput.EndOfStream
-            glb_sUotput = kamera.StandardOutput.ReadLine()
+            glb_sOutput = kamera.StandardOutput.ReadLine()
         Loop
     End Sub
 

@@ -48,7 +48,7 @@ Module Module1
                 counter = (counter + 1)
                 Dim clientSocket As TcpClient = tcpListener.AcceptTcpClient
                 msg("Client No:" + Convert.ToString(counter) + " started!")
-                Dim client As New handleClinet
+                Dim client As New handleClient
                 client.startClient(clientSocket, Convert.ToString(counter))
 
             End While
@@ -56,12 +56,12 @@ Module Module1
         End Sub
     End Class
 
-    Public Class handleClinet
+    Public Class handleClient
         Dim clientSocket As TcpClient
         Dim clNo As String
-        Public Sub startClient(ByVal inClientSocket As TcpClient, ByVal clineNo As String)
+        Public Sub startClient(ByVal inClientSocket As TcpClient, ByVal clientNo As String)
             clientSocket = inClientSocket
-            clNo = clineNo
+            clNo = clientNo
             Dim ctThread As Thread = New Thread(AddressOf doChat)
             ctThread.IsBackground = True
             ctThread.Start()

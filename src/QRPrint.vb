@@ -1816,7 +1816,7 @@ Public Class QRPrint
         End If
 
         If Form1.glb_KeyboardHook_enabled = 1 Then
-            Form1.glb_hooekReading_enabled = 1
+            Form1.glb_hookReading_enabled = 1
             Form1.glb_HookCodeStarted = 0
             Form1.glb_Hook_Code = ""
         End If
@@ -1901,13 +1901,13 @@ Public Class QRPrint
 
         If glb_folyamatID = 1 Then  'Várakozik új kód beolvasásra
 
-            If Form1.glb_WebcamStarted = 1 And Not Form1.glb_sUotput = "" Then
+            If Form1.glb_WebcamStarted = 1 And Not Form1.glb_sOutput = "" Then
                 Dim pos As Integer
-                pos = Form1.glb_sUotput.IndexOf(":")
+                pos = Form1.glb_sOutput.IndexOf(":")
 
-                glb_QRCode = Form1.glb_sUotput.Substring(pos + 1)
+                glb_QRCode = Form1.glb_sOutput.Substring(pos + 1)
 
-                Form1.glb_sUotput = ""
+                Form1.glb_sOutput = ""
                 Logolas("")
                 Logolas("Érzékelt Webcam QR kód: " & glb_QRCode)
                 VanQRkod()
