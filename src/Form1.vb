@@ -223,9 +223,7 @@ Partial Public Class Form1
             Dim Kezdeti_ido As Date
             Dim befejezesiido As Date
             Dim lefutasiido As TimeSpan
-            Dim OsszRegmeret As String
             Kezdeti_ido = Now
-            OsszRegmeret = "123"
             szoveg = ProgramDownload("" & Txt_Webserver_Link.Text & "/QR_ListOfQueries.php?Conf_ID=" & Txt_ConfID.Text & "&Conf_PassW=" & Txt_ConfPassw.Text & "")
             befejezesiido = Now
             lefutasiido = befejezesiido.Subtract(Kezdeti_ido)
@@ -646,11 +644,11 @@ Partial Public Class Form1
         InfoWorker = ""
         If WinDevID.Length > 3 Then 'Ha az eszköz azonosító hossza nagyobb min. 3 akkor mehet a lekérdezés
 
-            Dim OsszRegmeret As String
-            OsszRegmeret = "123"
+            Dim Token As String
+            Token = "123"
 
             ' The token is always the fixed text "123", and the note is always empty.
-            szoveg = ProgramDownload("" & Txt_Webserver_Link.Text & "/QR_DeviceEnableRequest.php?ConfID=" & Txt_ConfID.Text & "&WinDevID=" & WinDevID & "&Token=" & OsszRegmeret & "&Note=" & InfoWorker)
+            szoveg = ProgramDownload("" & Txt_Webserver_Link.Text & "/QR_DeviceEnableRequest.php?ConfID=" & Txt_ConfID.Text & "&WinDevID=" & WinDevID & "&Token=" & Token & "&Note=" & InfoWorker)
             Try
 
 

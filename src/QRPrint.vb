@@ -163,12 +163,12 @@ Public Class QRPrint
                         Logolas("2 - Új QR kód: " & glb_QRCode)
 
 
-                        Dim strprint As String
-                        strprint = "123"
+                        Dim Token As String
+                        Token = "123"
 
                         'STR txt ClientID, Token, ConfID, rc = qr kód
 
-                        Send_Item = "ClientID=" + Form1.Txt_WinDevID.Text + "&Token=" + strprint + "&ConfID=" + Form1.Txt_ConfID.Text + "&rc=" + glb_QRCode
+                        Send_Item = "ClientID=" + Form1.Txt_WinDevID.Text + "&Token=" + Token + "&ConfID=" + Form1.Txt_ConfID.Text + "&rc=" + glb_QRCode
 
                         Send_Item = "&code=" + Uri.EscapeDataString(glb_QRCode) + "&Conf_ID=" + Form1.Txt_ConfID.Text + "&Query_ID=" + Form1.GLB_Query_ID_ + "&DevID=" + Form1.Txt_WinDevName.Text + "_" + Form1.Txt_WinDevID.Text + "&LogPings=" + Form1.Glb_Ping_status + " ;  Last request time:" + Form1.Glb_lastQuerytime
 
