@@ -170,7 +170,6 @@ Partial Public Class Form1
 
         Dim szoveg As String 'HTML válasz változó
         Dim WinDevID As String
-        Dim WinDevNameMyDev As String
 
         WinDevID = My.Settings.WinDevID 'Eszköz azonosító lekérése, erre alapozódik minden lekérdezés
 
@@ -634,7 +633,6 @@ Partial Public Class Form1
 
         Dim szoveg As String = "" 'HTML válasz változó
         Dim WinDevID As String
-        Dim WinDevNameMyDev As String
 
         WinDevID = My.Settings.WinDevID 'Eszköz azonosító lekérése, erre alapozódik minden lekérdezés
 
@@ -737,7 +735,6 @@ Partial Public Class Form1
                 BackgroundWorker_Ping.RunWorkerAsync()
             End If
         Catch ex As Exception
-            GLB_WebserverLinkPinghez = GLB_WebserverLinkPinghez
         End Try
         ' The link is copied into a field for the worker, which runs off the UI thread. The colour
         ' checks run in order, so Network Error overrides Poor, and Poor overrides Warning.
@@ -782,7 +779,6 @@ Partial Public Class Form1
                 BackgroundWorker_Ping.RunWorkerAsync()
             End If
         Catch ex As Exception
-            GLB_WebserverLinkPinghez = GLB_WebserverLinkPinghez
         End Try
 
         Timer_pingMonitor.Enabled = True

@@ -23,8 +23,6 @@ Public Class HostesView
     Public Function IsOnScreen(ByVal form As Form) As Boolean
         Dim screens As Screen() = Screen.AllScreens
         For Each screen As Screen In screens
-            Dim formRectangle As New Rectangle(form.Left, form.Top, form.Width, form.Height)
-
             If screen.WorkingArea.Contains(form.Left, form.Top) _
             Or screen.WorkingArea.Contains(form.Left + form.Width, form.Top + form.Height) Then
                 Return True

@@ -239,8 +239,6 @@ Public Class QRPrint
         Try
             result = clt.UploadString(data, "")
         Catch ex As Exception
-            Dim ErrMessage As String
-            ErrMessage = ex.Message
             Try
                 Logolas("Hiba volt, Ismételt HTML kérés")
                 result = clt.UploadString(data, "")
@@ -818,18 +816,13 @@ Public Class QRPrint
         Dim keret_toll = New Pen(rajzol_e)  'nyomtatási penna definíciók
         keret_toll.Width = 8
 
-        Dim nyomtato_sor As Single = 0
         Dim seged_sor As Single = 0
         Dim vcounter As Integer = 0
-        Dim layout_left As Single = ev.MarginBounds.Left
         Dim layout_right As Single = ev.MarginBounds.Right
         Dim layout_top As Single = ev.MarginBounds.Top
-        Dim layout_width As Single = ev.PageBounds.Width
-        Dim layout_vertical As Single = ev.PageBounds.Height
         Dim textbox_cont As String = Nothing
         Dim defaultFont1 As New Font("Arial", 18, FontStyle.Bold)
         Dim defaultFont2 As New Font("Arial", 20, FontStyle.Bold)
-        Dim defaultFont3 As New Font("Arial", 16, FontStyle.Regular)
         Dim defaultFont4 As New Font("Arial", 12, FontStyle.Regular)
 
         'AZONOSÍTÓ SZERINTI FOTÓ
@@ -840,13 +833,10 @@ Public Class QRPrint
             Dim centeralign As New StringFormat
             centeralign.Alignment = StringAlignment.Center
             centeralign.LineAlignment = StringAlignment.Center
-            layout_left = layout_left + 250
             layout_right = layout_right - 15
 
             Logolas("Nyomtatás előkészítése...")
-            'calculate the number of lines per page.
 
-            nyomtato_sor = ev.MarginBounds.Height / defaultFont1.GetHeight(ev.Graphics)
             textbox_cont = Kiirando_str(4)
             seged_sor = layout_top + vcounter * defaultFont1.GetHeight(ev.Graphics)
             Dim myrectangle As Rectangle = New Rectangle(210, -8, CInt(layout_right - 340), 50)
@@ -889,7 +879,6 @@ Public Class QRPrint
             centeralign.LineAlignment = StringAlignment.Center
 
 
-            layout_left = layout_left + 250
             layout_right = layout_right - 15
 
             Logolas("Nyomtatás előkészítése...")
@@ -900,8 +889,6 @@ Public Class QRPrint
             Dim marginhosz As Integer = 395
             Dim feherhosz As Integer = 390
             Dim feherkoz As Integer = 275
-            'calculate the number of lines per page.
-            nyomtato_sor = ev.MarginBounds.Height / defaultFont1.GetHeight(ev.Graphics)
             textbox_cont = Kiirando_str(4)
             seged_sor = layout_top + vcounter * defaultFont1.GetHeight(ev.Graphics)
             Dim myrectangle As Rectangle = New Rectangle(marginkoz, 2, feherhosz, 50)
@@ -963,31 +950,12 @@ Public Class QRPrint
             End If
 
 
-            Dim myrectangle11 As Rectangle = New Rectangle(25, 10, 780, 50)  'Event megnevezés
-            Dim myrectangle4 As Rectangle = New Rectangle(marginkoz, 100, feherhosz, 50)  'olvasáskizárást ellenőrzi
-            Dim myrectangle44 As Rectangle = New Rectangle(425, 110, 370, 50)  'olvasáskizárást ellenőrzi
-            Dim myrectangle21 As Rectangle = New Rectangle(210, CInt(seged_sor), CInt(layout_right - 340), 140)  'badge identity
-            Dim myrectangle22 As Rectangle = New Rectangle(25, CInt(seged_sor), 372, 140)  'badge identity2
-            Dim myrectangle29 As Rectangle = New Rectangle(marginhosz, 10, feherhosz, 560)  'Ticket 1 rajzolás
             Dim myrectangleTicket1 As Rectangle = New Rectangle(marginhosz, 10, feherhosz, feherkoz)  'Ticket 1 rajzolás
             Dim myrectangleTicket2 As Rectangle = New Rectangle(marginhosz, 20 + feherkoz, feherhosz, feherkoz)  'Ticket 2 rajzolás
-            Dim myrectangle29a As Rectangle = New Rectangle(marginhosz, 580, feherhosz, 560)  'Ticket 3 rajzolás
             Dim myrectangleTicket3 As Rectangle = New Rectangle(marginhosz, 580, feherhosz, feherkoz)  'Ticket 3 rajzolás
             Dim myrectangleTicket4 As Rectangle = New Rectangle(marginhosz, 590 + feherkoz, feherhosz, feherkoz)  'Ticket 4 rajzolás
-            Dim myrectangle29b As Rectangle = New Rectangle(marginkoz, 580, feherhosz, 560)  'Ticket 5 rajzolás
             Dim myrectangleTicket5 As Rectangle = New Rectangle(marginkoz, 580, feherhosz, feherkoz)  'Ticket 5 rajzolás
             Dim myrectangleTicket6 As Rectangle = New Rectangle(marginkoz, 590 + feherkoz, feherhosz, feherkoz)  'Ticket 6 rajzolás
-
-            '-------------------- QR kód QR képros pen7_blue -------------------
-            Dim pen7_blue = New Pen(Brushes.DeepSkyBlue)  'nyomtatási penna definíciók
-            Dim pen7_green = New Pen(Brushes.Green)  'nyomtatási penna definíciók
-            Dim pen7_gray = New Pen(Brushes.Gray)
-
-            pen7_blue.Width = CType(Me.Width = 8, Single)
-            pen7_blue.Width = CType(Me.Width = 0, Single)
-            pen7_gray.Width = CType(Me.Width = 0, Single)
-
-            pen7_blue.LineJoin = Drawing2D.LineJoin.Bevel
 
             If ConfigFilenev2.Length > 5 Then
                 If File.Exists(ConfigFilenev2) Then
@@ -1166,9 +1134,6 @@ Public Class QRPrint
             '5 - jogosultságok
 
 
-            Dim defaultFont1b As New Font("Arial", 16, FontStyle.Bold)
-            Dim defaultFont2b As New Font("Arial", 20, FontStyle.Bold)
-            Dim defaultFont3b As New Font("Arial", 14, FontStyle.Regular)
             Dim defaultFont4b As New Font("Arial", 10, FontStyle.Regular)
 
             textbox_cont = Kiirando_str(2)
@@ -1402,7 +1367,6 @@ Public Class QRPrint
                 Dim kiirando_szoveg As String
 
                 Dim kiirando_adatsorszam As Integer
-                Dim autofont As String
 
                 kiirando_szoveg = nyomtatas(i3 + 1, 6)
                 If IsNumeric(kiirando_szoveg) Then
@@ -1411,7 +1375,6 @@ Public Class QRPrint
                     Else
                         kiirando_adatsorszam = 0
                     End If
-                    autofont = nyomtatas(i3 + 1, 11)	'ha Ture betükép méret mega  pot dupla kattintás szövegének fontjával!!!!
                 End If
 
                 '-------autorotate-------
@@ -1575,7 +1538,6 @@ Public Class QRPrint
 
                     Dim kiirando_szoveg As String
                     Dim kiirando_adatsorszam As Integer
-                    Dim autofont As String
 
                     kiirando_szoveg = nyomtatas(i3 + 1, 6)
                     If IsNumeric(kiirando_szoveg) Then
@@ -1584,7 +1546,6 @@ Public Class QRPrint
                         Else
                             kiirando_adatsorszam = 0
                         End If
-                        autofont = nyomtatas(i3 + 1, 11)	'ha Ture betükép méret mega  pot dupla kattintás szövegének fontjával!!!!
                     End If
 
                     Dim Tsablon_kitoltes_x_mm As Integer = left_mm
@@ -1711,8 +1672,6 @@ Public Class QRPrint
                 textHeight = mesr.Height
 
             End While
-
-            FontSize = FontSize
 
             Return FontSize
         Catch ex As Exception
