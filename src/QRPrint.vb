@@ -879,8 +879,6 @@ Public Class QRPrint
             centeralign.LineAlignment = StringAlignment.Center
 
 
-            layout_right = layout_right - 15
-
             Logolas("Nyomtatás előkészítése...")
 
             '-------------------  ticket print  ----------------------
@@ -890,7 +888,6 @@ Public Class QRPrint
             Dim feherhosz As Integer = 390
             Dim feherkoz As Integer = 275
             textbox_cont = Kiirando_str(4)
-            seged_sor = layout_top + vcounter * defaultFont1.GetHeight(ev.Graphics)
             Dim myrectangle As Rectangle = New Rectangle(marginkoz, 2, feherhosz, 50)
             ev.Graphics.DrawString(textbox_cont, defaultFont1, Brushes.Black, myrectangle, centeralign)
 
