@@ -14,7 +14,7 @@ Partial Public Class Form1
 
     Dim Glb_Quieries_lists(,) 'Indexelt lekérdezésnlista tömbje, A frissítési idejében kapja az értékeit egyszerre, illetve a selected események figyelik és a ReadqueryData kitölti máskor csak olvasással súlyozzak!!! 
 
-    Public GLB_Query_ID_ As String
+    Public GLB_Query_ID As String
     Public Glb_Full_ParticipantsList(,) As Object
     Public GLB_Full_Partic_Szama As Integer
     Public GLB_Full_Partic_AktPrint As Integer
@@ -437,7 +437,7 @@ Partial Public Class Form1
 
             QRPrint.glb_FunkcioAzonosito = Glb_Quieries_lists(IDX, 3)
 
-            GLB_Query_ID_ = Glb_Quieries_lists(IDX, 0)
+            GLB_Query_ID = Glb_Quieries_lists(IDX, 0)
 
             ' Column 3 is compared as a number. 15 opens the welcome board, values below 15 open
             ' the QR reader, and any other value only closes the welcome board.

@@ -170,7 +170,7 @@ Public Class QRPrint
 
                         Send_Item = "ClientID=" + Form1.Txt_WinDevID.Text + "&Token=" + Token + "&ConfID=" + Form1.Txt_ConfID.Text + "&rc=" + glb_QRCode
 
-                        Send_Item = "&code=" + Uri.EscapeDataString(glb_QRCode) + "&Conf_ID=" + Form1.Txt_ConfID.Text + "&Query_ID=" + Form1.GLB_Query_ID_ + "&DevID=" + Form1.Txt_WinDevName.Text + "_" + Form1.Txt_WinDevID.Text + "&LogPings=" + Form1.Glb_Ping_status + " ;  Last request time:" + Form1.Glb_lastQuerytime
+                        Send_Item = "&code=" + Uri.EscapeDataString(glb_QRCode) + "&Conf_ID=" + Form1.Txt_ConfID.Text + "&Query_ID=" + Form1.GLB_Query_ID + "&DevID=" + Form1.Txt_WinDevName.Text + "_" + Form1.Txt_WinDevID.Text + "&LogPings=" + Form1.Glb_Ping_status + " ;  Last request time:" + Form1.Glb_lastQuerytime
 
                         If Glb_ForcePrint = 1 Then  '7-es funkció üzenet
                             Glb_ForcePrint = 0
@@ -319,7 +319,7 @@ Public Class QRPrint
             Dim start_pos As Integer
             Dim end_pos As Integer
 
-            Dim README As String
+            Dim Valasz_mezok As String
 
             result = e.Result.ToString
             If result.IndexOf("#SUCCESS") > 0 Then
@@ -339,12 +339,12 @@ Public Class QRPrint
 
                     Dim c As Integer = 0
                     Do Until c > 20
-                        README = README & c & "(" & c + 1 & "):" & tomb(c) & "; "
+                        Valasz_mezok = Valasz_mezok & c & "(" & c + 1 & "):" & tomb(c) & "; "
 
                         c = c + 1
                     Loop
 
-                    Logolas(README)
+                    Logolas(Valasz_mezok)
 
                     glb_folyamatID = 3
                     OnlineFeldolgozasa(tomb)
@@ -1403,10 +1403,10 @@ Public Class QRPrint
                     'FONT max behúzása
 
                     Dim nevopt2 As Single = GetMaxFontSize(ev.Graphics, textbox_cont, Tsablon_kitoltes_szov, Tsablon_kitoltes_stilusa, Tsablon_kitoltes_merete, myrectangle_akt2)
-                    Dim testsablon_kitoltes_test As New Font(Tsablon_kitoltes_szov, nevopt2, Tsablon_kitoltes_stilusa)
+                    Dim Tsablon_kitoltes_illesztett As New Font(Tsablon_kitoltes_szov, nevopt2, Tsablon_kitoltes_stilusa)
 
                     If nyomtatas(i3 + 1, 11) = "True" Then
-                        defaultFont = testsablon_kitoltes_test
+                        defaultFont = Tsablon_kitoltes_illesztett
                     End If
 
                     '----autorotate----
@@ -1568,10 +1568,10 @@ Public Class QRPrint
                         'FONT max behúzása
 
                         Dim nevopt2 As Single = GetMaxFontSize(G, textbox_cont, Tsablon_kitoltes_szov, Tsablon_kitoltes_stilusa, Tsablon_kitoltes_merete, myrectangle_akt3)
-                        Dim testsablon_kitoltes_test As New Font(Tsablon_kitoltes_szov, nevopt2, Tsablon_kitoltes_stilusa)
+                        Dim Tsablon_kitoltes_illesztett As New Font(Tsablon_kitoltes_szov, nevopt2, Tsablon_kitoltes_stilusa)
 
                         If nyomtatas(i3 + 1, 11) = "True" Then
-                            defaultFont = testsablon_kitoltes_test
+                            defaultFont = Tsablon_kitoltes_illesztett
                         End If
 
                         G.DrawString(textbox_cont, defaultFont, Brushes.Black, myrectangle_akt3, Tsablon_kitoltes_igazit)
