@@ -9,7 +9,6 @@ Imports System.Net
 Imports System.Drawing.Printing
 Imports System
 Imports System.Security.Cryptography
-Imports FenvoVia.SendMail
 Imports System.Drawing.Drawing2D
 
 Module Module1

@@ -24,13 +24,11 @@ Public Class TCPconnection
 
             ' ---receive the text---
             Dim inStream As Byte() = New Byte(10024) {}
-            receivedBytesLen = clientSocket.ReceiveBufferSize
             ' Available counts only bytes already arrived, so a reply slower than this pause is
             ' not read.
             System.Threading.Thread.Sleep(100)
-            ' The buffer holds 10025 bytes; a larger Available makes Read throw, and above 32767
-            ' CShort overflows first, both ending in the Catch.
-            receivedBytesLen = outStream.Read(inStream, 0, CShort(clientSocket.Available()))
+            ' The buffer holds 10025 bytes; a larger Available makes Read throw, ending in the Catch.
+            receivedBytesLen = outStream.Read(inStream, 0, clientSocket.Available())
             Dim returndata As String = System.Text.Encoding.ASCII.GetString(inStream, 0, receivedBytesLen)
             msg("Data from Server : " + returndata)
         Catch ex As Exception
