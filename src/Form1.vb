@@ -197,7 +197,7 @@ Partial Public Class Form1
                         AdatmostLink = AdatmostLink.Substring(startIndex:=pos)
                     End If
 
-                    PingEredmeny = "Ping: " & QRPrint.pingeles1(AdatmostLink)
+                    PingEredmeny = "Ping: " & QRPrint.pingeles(AdatmostLink)
                 Else
                     AdatmostLink = "!"
                 End If
@@ -209,7 +209,7 @@ Partial Public Class Form1
                         AdatmostLink = AdatmostLink.Substring(startIndex:=pos, length:=AdatmostLink.Length - pos)
                     End If
 
-                    PingEredmeny = "Ping: " & QRPrint.pingeles1(AdatmostLink)
+                    PingEredmeny = "Ping: " & QRPrint.pingeles(AdatmostLink)
                 End If
 
             Catch ex As Exception
@@ -264,29 +264,29 @@ Partial Public Class Form1
                             ' and after the last one are skipped. A row needs at least 12
                             ' "|"-separated fields, since fields 0 to 11 are read.
                             For j As Integer = 1 To result.Length - 2
-                                Dim result2 As String() = result(j).Split(Chr(124))
+                                Dim mezok As String() = result(j).Split(Chr(124))
                                 ' Only rows whose field 4 is "0" or "2" are kept. Skipped rows do
                                 ' not advance darab, so kept rows stay packed from index 0.
-                                If (result2(4) = "0" Or result2(4) = "2") Then
-                                    Glb_Quieries_lists(darab, 0) = result2(0) 'Lekérdezés ID
-                                    Glb_Quieries_lists(darab, 1) = result2(1)
-                                    Glb_Quieries_lists(darab, 2) = result2(2)
-                                    Glb_Quieries_lists(darab, 3) = result2(3) 'Lekérdezés azonosító
-                                    Glb_Quieries_lists(darab, 4) = result2(4)
-                                    Glb_Quieries_lists(darab, 5) = result2(5)
-                                    Glb_Quieries_lists(darab, 6) = result2(6)
-                                    Glb_Quieries_lists(darab, 7) = result2(7)
-                                    Glb_Quieries_lists(darab, 8) = result2(8)
-                                    Glb_Quieries_lists(darab, 9) = result2(9)
+                                If (mezok(4) = "0" Or mezok(4) = "2") Then
+                                    Glb_Quieries_lists(darab, 0) = mezok(0) 'Lekérdezés ID
+                                    Glb_Quieries_lists(darab, 1) = mezok(1)
+                                    Glb_Quieries_lists(darab, 2) = mezok(2)
+                                    Glb_Quieries_lists(darab, 3) = mezok(3) 'Lekérdezés azonosító
+                                    Glb_Quieries_lists(darab, 4) = mezok(4)
+                                    Glb_Quieries_lists(darab, 5) = mezok(5)
+                                    Glb_Quieries_lists(darab, 6) = mezok(6)
+                                    Glb_Quieries_lists(darab, 7) = mezok(7)
+                                    Glb_Quieries_lists(darab, 8) = mezok(8)
+                                    Glb_Quieries_lists(darab, 9) = mezok(9)
                                     ' These are overwritten by every kept row, so the label shows
                                     ' the values of the last kept row.
-                                    Glb_ConfShortName = result2(10)
-                                    Glb_DeviceName = result2(11)
+                                    Glb_ConfShortName = mezok(10)
+                                    Glb_DeviceName = mezok(11)
                                     ' Items are added in the same order as rows of
                                     ' Glb_Quieries_lists, so the combo's SelectedIndex is the row
                                     ' index used when a configuration is started. Keep both
                                     ' filtered by the same condition.
-                                    Cmb_ListOfQueries.Items.Add(result2(2)) 'Lekérdezés azonosító
+                                    Cmb_ListOfQueries.Items.Add(mezok(2)) 'Lekérdezés azonosító
                                     darab = darab + 1
                                 End If
                             Next
@@ -302,15 +302,15 @@ Partial Public Class Form1
                             ' are stored, as configuration ID and layout text.
                             If szoveg.Contains("÷") Then
                                 Dim PrintOutResult As String() = szoveg.Split("÷"c)
-                                Dim result2 As String() = PrintOutResult(1).Split("×"c)
+                                Dim PrintOutElemek As String() = PrintOutResult(1).Split("×"c)
 
                                 ' The count is reset so that a reload replaces the earlier layouts
                                 ' instead of appending to them.
                                 Glb_Printouts_Konfigszam = 0
-                                ReDim Glb_PrintOuts_Tomb(result2.Length, 1)
-                                For j As Integer = 0 To result2.Length - 1
-                                    If result2(j).Contains("|") Then
-                                        PrintOutSTringek = result2(j).Split(Chr(124))
+                                ReDim Glb_PrintOuts_Tomb(PrintOutElemek.Length, 1)
+                                For j As Integer = 0 To PrintOutElemek.Length - 1
+                                    If PrintOutElemek(j).Contains("|") Then
+                                        PrintOutSTringek = PrintOutElemek(j).Split(Chr(124))
 
                                         Glb_PrintOuts_Tomb(Glb_Printouts_Konfigszam, 0) = PrintOutSTringek(0) 'Konfigurációs azonosító
                                         Glb_PrintOuts_Tomb(Glb_Printouts_Konfigszam, 1) = PrintOutSTringek(1) 'NyomtatványSTring
@@ -390,16 +390,16 @@ Partial Public Class Form1
 
         client.Encoding = System.Text.Encoding.UTF8
 
-        Dim result2 As String
+        Dim valasz As String
         Try
             ' UploadString sends a POST with an empty body, and all parameters travel in the URL.
             ' One retry is made. After two failures "KeresHiba" is returned, which holds no
             ' "SELECT" and so reads as a failed reply to callers.
-            result2 = client.UploadString(data, "")
+            valasz = client.UploadString(data, "")
         Catch ex As Exception
             Try
                 QRPrint.Logolas(text:="Hiba volt, Ismételt HTML kérés")
-                result2 = client.UploadString(data, "")
+                valasz = client.UploadString(data, "")
             Catch ex2 As Exception
                 QRPrint.Logolas(text:="Megint hiba volt, HTML kérés 2x sem sikerült.")
                 Return "KeresHiba"
@@ -409,15 +409,15 @@ Partial Public Class Form1
 
 
         Dim pozI As Integer
-        pozI = result2.IndexOf("SELECT")
+        pozI = valasz.IndexOf("SELECT")
         ' A "SELECT" at index 0 is logged as an error. Both branches return the reply unchanged,
         ' and only the log entry differs.
         If pozI > 0 Then
             QRPrint.Logolas(text:="HTML válasz: SUCCESS ")
-            Return result2
+            Return valasz
         Else
             QRPrint.Logolas(text:="HTML válasz: ERROR - Sikertelen ")
-            Return result2
+            Return valasz
 
         End If
     End Function
@@ -503,12 +503,12 @@ Partial Public Class Form1
                     ' first "#" and after the last are skipped. Record j lands in row j - 1, and only
                     ' columns 1 to 4 and 14 are filled, so a record needs at least 15 fields.
                     For j As Integer = 1 To result.Length - 2
-                        Dim result2 As String() = result(j).Split(";")
-                        Glb_Full_ParticipantsList(j - 1, 1) = result2(1)
-                        Glb_Full_ParticipantsList(j - 1, 2) = result2(2)
-                        Glb_Full_ParticipantsList(j - 1, 3) = result2(3)
-                        Glb_Full_ParticipantsList(j - 1, 4) = result2(4)
-                        Glb_Full_ParticipantsList(j - 1, 14) = result2(14)
+                        Dim mezok As String() = result(j).Split(";")
+                        Glb_Full_ParticipantsList(j - 1, 1) = mezok(1)
+                        Glb_Full_ParticipantsList(j - 1, 2) = mezok(2)
+                        Glb_Full_ParticipantsList(j - 1, 3) = mezok(3)
+                        Glb_Full_ParticipantsList(j - 1, 4) = mezok(4)
+                        Glb_Full_ParticipantsList(j - 1, 14) = mezok(14)
                         GLB_Full_Partic_Szama = j - 1
                     Next
                 End If

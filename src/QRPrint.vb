@@ -137,7 +137,7 @@ Public Class QRPrint
                                 linkrow = linkrow.Substring(pos)
                             End If
 
-                            Logolas("Ping: " & pingeles1(linkrow))
+                            Logolas("Ping: " & pingeles(linkrow))
 
 
                             If Form1.Txt_Webserver_Link.Text.Contains(linkrow) Then
@@ -148,7 +148,7 @@ Public Class QRPrint
                                     Dim pos As Integer = linkrow.LastIndexOf("/") + 1
                                     linkrow = linkrow.Substring(pos, linkrow.Length - pos)
                                 End If
-                                Logolas("Ping: " & pingeles1(linkrow))
+                                Logolas("Ping: " & pingeles(linkrow))
                             End If
 
 
@@ -1979,7 +1979,7 @@ Public Class QRPrint
         Logolas("Automatikus feloldás: Olvasás tiltva van Eszköz olvasás miatt. ISmét engedélyezve")
     End Sub
 
-    Function pingeles1(v_IPaddr As String)
+    Function pingeles(v_IPaddr As String)
         Try
             If v_IPaddr.Contains("/") Then
                 Dim pos As Integer = v_IPaddr.LastIndexOf("/")
