@@ -893,55 +893,55 @@ Public Class QRPrint
 
             'nyomtatási sablon txt-k hagyományos nyomtatási sablonból
             Logolas("Jegyek képekkönyvtár: " + Form1.Lbl_TicketFolder.Text)
-            Dim ConfigFilenev2 As String
-            Dim ConfigFilenev3 As String
-            Dim ConfigFilenev4 As String
-            Dim ConfigFilenev5 As String
-            Dim ConfigFilenev6 As String
-            Dim ConfigFilenev7 As String
+            Dim TicketFilenev1 As String
+            Dim TicketFilenev2 As String
+            Dim TicketFilenev3 As String
+            Dim TicketFilenev4 As String
+            Dim TicketFilenev5 As String
+            Dim TicketFilenev6 As String
             If System.IO.Directory.Exists(Form1.Lbl_TicketFolder.Text) Then
 
-                ConfigFilenev2 = ""
-                ConfigFilenev3 = ""
-                ConfigFilenev4 = ""
-                ConfigFilenev5 = ""
-                ConfigFilenev6 = ""
-                ConfigFilenev7 = ""
+                TicketFilenev1 = ""
+                TicketFilenev2 = ""
+                TicketFilenev3 = ""
+                TicketFilenev4 = ""
+                TicketFilenev5 = ""
+                TicketFilenev6 = ""
 
                 If Kiirando_str(15).Length > 5 Then
                     If Kiirando_str(15).Contains("|") Then
                         Dim tomb As String()
                         tomb = Kiirando_str(15).Split("|")
                         If tomb.Length > 0 Then
-                            ConfigFilenev2 = Form1.Lbl_TicketFolder.Text + "\" + tomb(0)
+                            TicketFilenev1 = Form1.Lbl_TicketFolder.Text + "\" + tomb(0)
                         End If
                         If tomb.Length > 1 Then
-                            ConfigFilenev3 = Form1.Lbl_TicketFolder.Text + "\" + tomb(1)
+                            TicketFilenev2 = Form1.Lbl_TicketFolder.Text + "\" + tomb(1)
                         End If
                         If tomb.Length > 2 Then
-                            ConfigFilenev4 = Form1.Lbl_TicketFolder.Text + "\" + tomb(2)
+                            TicketFilenev3 = Form1.Lbl_TicketFolder.Text + "\" + tomb(2)
                         End If
                         If tomb.Length > 3 Then
-                            ConfigFilenev5 = Form1.Lbl_TicketFolder.Text + "\" + tomb(3)
+                            TicketFilenev4 = Form1.Lbl_TicketFolder.Text + "\" + tomb(3)
                         End If
                         If tomb.Length > 4 Then
-                            ConfigFilenev6 = Form1.Lbl_TicketFolder.Text + "\" + tomb(4)
+                            TicketFilenev5 = Form1.Lbl_TicketFolder.Text + "\" + tomb(4)
                         End If
                         If tomb.Length > 5 Then
-                            ConfigFilenev7 = Form1.Lbl_TicketFolder.Text + "\" + tomb(5)
+                            TicketFilenev6 = Form1.Lbl_TicketFolder.Text + "\" + tomb(5)
                         End If
                     Else
-                        ConfigFilenev2 = Form1.Lbl_TicketFolder.Text + "\" + Kiirando_str(15)
+                        TicketFilenev1 = Form1.Lbl_TicketFolder.Text + "\" + Kiirando_str(15)
                     End If
                 End If
 
             Else
-                ConfigFilenev2 = ""
-                ConfigFilenev3 = ""
-                ConfigFilenev4 = ""
-                ConfigFilenev5 = ""
-                ConfigFilenev6 = ""
-                ConfigFilenev7 = ""
+                TicketFilenev1 = ""
+                TicketFilenev2 = ""
+                TicketFilenev3 = ""
+                TicketFilenev4 = ""
+                TicketFilenev5 = ""
+                TicketFilenev6 = ""
                 Logolas("Hiányzik a Ticket képek könyvtár")
                 MsgBox("Hiányzik a Jegy képekhez tartozó könyvtár / Missing folder for tickets")
             End If
@@ -954,81 +954,81 @@ Public Class QRPrint
             Dim myrectangleTicket5 As Rectangle = New Rectangle(marginkoz, 580, feherhosz, feherkoz)  'Ticket 5 rajzolás
             Dim myrectangleTicket6 As Rectangle = New Rectangle(marginkoz, 590 + feherkoz, feherhosz, feherkoz)  'Ticket 6 rajzolás
 
-            If ConfigFilenev2.Length > 5 Then
-                If File.Exists(ConfigFilenev2) Then
-                    Using TicketImage = Image.FromFile(ConfigFilenev2)
+            If TicketFilenev1.Length > 5 Then
+                If File.Exists(TicketFilenev1) Then
+                    Using TicketImage = Image.FromFile(TicketFilenev1)
                         ev.Graphics.DrawImage(TicketImage, myrectangleTicket1)
                     End Using
                     Dim myrectangleQR1 As Rectangle = New Rectangle(myrectangleTicket1.X + myrectangleTicket1.Width - 65, myrectangleTicket1.Y + myrectangleTicket1.Height - 78, 60, 60)  'QR code a kép jobalsó sarkában
                     ev.Graphics.DrawImage(QrCodeImgControl1.Image, myrectangleQR1)
                 Else
-                    Logolas("Hiányzó jegy kép / Missing ticket :" & ConfigFilenev2)
-                    MsgBox("Hiányzó jegy / Missing ticket :" & ConfigFilenev2)
+                    Logolas("Hiányzó jegy kép / Missing ticket :" & TicketFilenev1)
+                    MsgBox("Hiányzó jegy / Missing ticket :" & TicketFilenev1)
                 End If
             End If
             'ticket2
-            If ConfigFilenev3.Length > 5 Then
-                If File.Exists(ConfigFilenev3) Then
-                    Using TicketImage = Image.FromFile(ConfigFilenev3)
+            If TicketFilenev2.Length > 5 Then
+                If File.Exists(TicketFilenev2) Then
+                    Using TicketImage = Image.FromFile(TicketFilenev2)
                         ev.Graphics.DrawImage(TicketImage, myrectangleTicket2)
                     End Using
                     Dim myrectangleQR2 As Rectangle = New Rectangle(myrectangleTicket2.X + myrectangleTicket2.Width - 65, myrectangleTicket2.Y + myrectangleTicket2.Height - 78, 60, 60)  'QR code a kép jobalsó sarkában
                     ev.Graphics.DrawImage(QrCodeImgControl1.Image, myrectangleQR2)
                 Else
-                    Logolas("Hiányzó jegy kép / Missing ticket :" & ConfigFilenev3)
-                    MsgBox("Hiányzó jegy / Missing ticket :" & ConfigFilenev3)
+                    Logolas("Hiányzó jegy kép / Missing ticket :" & TicketFilenev2)
+                    MsgBox("Hiányzó jegy / Missing ticket :" & TicketFilenev2)
                 End If
             End If
             'ticket3
-            If ConfigFilenev4.Length > 5 Then
-                If File.Exists(ConfigFilenev4) Then
-                    Using TicketImage = Image.FromFile(ConfigFilenev4)
+            If TicketFilenev3.Length > 5 Then
+                If File.Exists(TicketFilenev3) Then
+                    Using TicketImage = Image.FromFile(TicketFilenev3)
                         ev.Graphics.DrawImage(TicketImage, myrectangleTicket5)
                     End Using
                     Dim myrectangleQR3 As Rectangle = New Rectangle(myrectangleTicket5.X + myrectangleTicket5.Width - 65, myrectangleTicket5.Y + myrectangleTicket5.Height - 78, 60, 60)  'QR code a kép jobalsó sarkában
                     ev.Graphics.DrawImage(QrCodeImgControl1.Image, myrectangleQR3)
                 Else
-                    Logolas("Hiányzó jegy kép / Missing ticket :" & ConfigFilenev4)
-                    MsgBox("Hiányzó jegy / Missing ticket :" & ConfigFilenev4)
+                    Logolas("Hiányzó jegy kép / Missing ticket :" & TicketFilenev3)
+                    MsgBox("Hiányzó jegy / Missing ticket :" & TicketFilenev3)
                 End If
             End If
             'ticket4
-            If ConfigFilenev5.Length > 5 Then
-                If File.Exists(ConfigFilenev5) Then
-                    Using TicketImage = Image.FromFile(ConfigFilenev5)
+            If TicketFilenev4.Length > 5 Then
+                If File.Exists(TicketFilenev4) Then
+                    Using TicketImage = Image.FromFile(TicketFilenev4)
                         ev.Graphics.DrawImage(TicketImage, myrectangleTicket6)
                     End Using
                     Dim myrectangleQR4 As Rectangle = New Rectangle(myrectangleTicket6.X + myrectangleTicket6.Width - 65, myrectangleTicket6.Y + myrectangleTicket6.Height - 78, 60, 60)  'QR code a kép jobalsó sarkában
                     ev.Graphics.DrawImage(QrCodeImgControl1.Image, myrectangleQR4)
                 Else
-                    Logolas("Hiányzó jegy kép / Missing ticket :" & ConfigFilenev5)
-                    MsgBox("Hiányzó jegy / Missing ticket :" & ConfigFilenev5)
+                    Logolas("Hiányzó jegy kép / Missing ticket :" & TicketFilenev4)
+                    MsgBox("Hiányzó jegy / Missing ticket :" & TicketFilenev4)
                 End If
             End If
             'ticket5
-            If ConfigFilenev6.Length > 5 Then
-                If File.Exists(ConfigFilenev6) Then
-                    Using TicketImage = Image.FromFile(ConfigFilenev6)
+            If TicketFilenev5.Length > 5 Then
+                If File.Exists(TicketFilenev5) Then
+                    Using TicketImage = Image.FromFile(TicketFilenev5)
                         ev.Graphics.DrawImage(TicketImage, myrectangleTicket3)
                     End Using
                     Dim myrectangleQR5 As Rectangle = New Rectangle(myrectangleTicket3.X + myrectangleTicket3.Width - 65, myrectangleTicket3.Y + myrectangleTicket3.Height - 78, 60, 60)  'QR code a kép jobalsó sarkában
                     ev.Graphics.DrawImage(QrCodeImgControl1.Image, myrectangleQR5)
                 Else
-                    Logolas("Hiányzó jegy kép / Missing ticket :" & ConfigFilenev6)
-                    MsgBox("Hiányzó jegy / Missing ticket :" & ConfigFilenev6)
+                    Logolas("Hiányzó jegy kép / Missing ticket :" & TicketFilenev5)
+                    MsgBox("Hiányzó jegy / Missing ticket :" & TicketFilenev5)
                 End If
             End If
             'ticket6
-            If ConfigFilenev7.Length > 5 Then
-                If File.Exists(ConfigFilenev7) Then
-                    Using TicketImage = Image.FromFile(ConfigFilenev7)
+            If TicketFilenev6.Length > 5 Then
+                If File.Exists(TicketFilenev6) Then
+                    Using TicketImage = Image.FromFile(TicketFilenev6)
                         ev.Graphics.DrawImage(TicketImage, myrectangleTicket4)
                     End Using
                     Dim myrectangleQR6 As Rectangle = New Rectangle(myrectangleTicket4.X + myrectangleTicket4.Width - 65, myrectangleTicket4.Y + myrectangleTicket4.Height - 78, 60, 60)  'QR code a kép jobalsó sarkában
                     ev.Graphics.DrawImage(QrCodeImgControl1.Image, myrectangleQR6)
                 Else
-                    Logolas("Hiányzó jegy kép / Missing ticket :" & ConfigFilenev7)
-                    MsgBox("Hiányzó jegy / Missing ticket :" & ConfigFilenev7)
+                    Logolas("Hiányzó jegy kép / Missing ticket :" & TicketFilenev6)
+                    MsgBox("Hiányzó jegy / Missing ticket :" & TicketFilenev6)
                 End If
             End If
 
@@ -1324,10 +1324,10 @@ Public Class QRPrint
             If Not nyomtatas(0, 10) = "" And Not nyomtatas(0, 14) = "" Then
                 If nyomtatas(0, 10) = 102 Then
                     textbox_cont = nyomtatas(0, 14)
-                    Dim ConfigFilenev As String
-                    ConfigFilenev = Form1.Lbl_TicketFolder.Text + "\" + textbox_cont
-                    If File.Exists(ConfigFilenev) Then
-                        Using TicketImage = Image.FromFile(ConfigFilenev)
+                    Dim TicketFilenev As String
+                    TicketFilenev = Form1.Lbl_TicketFolder.Text + "\" + textbox_cont
+                    If File.Exists(TicketFilenev) Then
+                        Using TicketImage = Image.FromFile(TicketFilenev)
                             ev.Graphics.DrawImage(TicketImage, myrectangle_teljes)
                         End Using
                     End If
@@ -1438,14 +1438,14 @@ Public Class QRPrint
 
                     If kiirando_adatsorszam = 102 Then 'Ticket kép nyomtatás
                         textbox_cont = nyomtatas(i3 + 1, 14)
-                        Dim ConfigFilenev As String
-                        ConfigFilenev = Form1.Lbl_TicketFolder.Text + "\" + textbox_cont
-                        If File.Exists(ConfigFilenev) Then
+                        Dim TicketFilenev As String
+                        TicketFilenev = Form1.Lbl_TicketFolder.Text + "\" + textbox_cont
+                        If File.Exists(TicketFilenev) Then
                             '----autorotate----
                             If nyomtatas(i3 + 1, 18) = "True" Then 'forgatás?
                                 ev.Graphics.RotateTransform(180)
                             End If
-                            Using TicketImage = Image.FromFile(ConfigFilenev)
+                            Using TicketImage = Image.FromFile(TicketFilenev)
                                 ev.Graphics.DrawImage(TicketImage, myrectangle_akt2)
                             End Using
                             If nyomtatas(i3 + 1, 18) = "True" Then 'forgatás?
@@ -1456,14 +1456,14 @@ Public Class QRPrint
 
                     If kiirando_adatsorszam = 104 Then 'badge kép nyomtatás
                         textbox_cont = Kiirando_str(15)
-                        Dim ConfigFilenev As String
-                        ConfigFilenev = Form1.Lbl_TicketFolder.Text + "\" + textbox_cont
-                        If File.Exists(ConfigFilenev) Then
+                        Dim TicketFilenev As String
+                        TicketFilenev = Form1.Lbl_TicketFolder.Text + "\" + textbox_cont
+                        If File.Exists(TicketFilenev) Then
                             '----autorotate----
                             If nyomtatas(i3 + 1, 18) = "True" Then 'forgatás?
                                 ev.Graphics.RotateTransform(180)
                             End If
-                            Using TicketImage = Image.FromFile(ConfigFilenev)
+                            Using TicketImage = Image.FromFile(TicketFilenev)
                                 ev.Graphics.DrawImage(TicketImage, myrectangle_akt2)
                             End Using
                             If nyomtatas(i3 + 1, 18) = "True" Then 'forgatás?
@@ -1495,10 +1495,10 @@ Public Class QRPrint
                 If Not nyomtatas(0, 10) = "" And Not nyomtatas(0, 14) = "" Then
                     If nyomtatas(0, 10) = 102 Then
                         textbox_cont = nyomtatas(0, 14)
-                        Dim ConfigFilenev As String
-                        ConfigFilenev = Form1.Lbl_TicketFolder.Text + "\" + textbox_cont
-                        If File.Exists(ConfigFilenev) Then
-                            Using TicketImage = Image.FromFile(ConfigFilenev)
+                        Dim TicketFilenev As String
+                        TicketFilenev = Form1.Lbl_TicketFolder.Text + "\" + textbox_cont
+                        If File.Exists(TicketFilenev) Then
+                            Using TicketImage = Image.FromFile(TicketFilenev)
                                 G.DrawImage(TicketImage, myrectangle_teljes)
                             End Using
                         End If
@@ -1589,10 +1589,10 @@ Public Class QRPrint
 
                         If kiirando_adatsorszam = 102 Then 'Ticket kép nyomtatás
                             textbox_cont = nyomtatas(i3 + 1, 14)
-                            Dim ConfigFilenev As String
-                            ConfigFilenev = Form1.Lbl_TicketFolder.Text + "\" + textbox_cont
-                            If File.Exists(ConfigFilenev) Then
-                                Using TicketImage = Image.FromFile(ConfigFilenev)
+                            Dim TicketFilenev As String
+                            TicketFilenev = Form1.Lbl_TicketFolder.Text + "\" + textbox_cont
+                            If File.Exists(TicketFilenev) Then
+                                Using TicketImage = Image.FromFile(TicketFilenev)
                                     G.DrawImage(TicketImage, myrectangle_akt3)
                                 End Using
                             End If
