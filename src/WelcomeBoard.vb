@@ -78,7 +78,7 @@ Public Class WelcomeBoard
         If UdvozlesVege = 0 Then
             ' The name flies to the row where it will stand on the board.
             Dim sor As Integer = Lst_WelcomeList.Items.Count - Lst_WelcomeList.TopIndex
-            CObj(Udvozlo).Child.EndWelcome(Lst_WelcomeList.Width \ 2, sor * Lst_WelcomeList.ItemHeight)
+            CType(CType(Udvozlo, System.Windows.Forms.Integration.ElementHost).Child, UserControl1).EndWelcome(Lst_WelcomeList.Width \ 2, sor * Lst_WelcomeList.ItemHeight)
             UdvozlesVege = 1
             Tmr_Welcome.Interval = 1000
         Else
