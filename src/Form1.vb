@@ -385,8 +385,7 @@ Partial Public Class Form1
         ServicePointManager.SecurityProtocol = SecurityProtocolType.Tls12
 
         ServicePointManager.ServerCertificateValidationCallback = New System.Net.Security.RemoteCertificateValidationCallback(AddressOf ValidateServerCertificate)
-        Dim cc As New CredentialCache()
-        client.Credentials = cc
+        client.Credentials = New CredentialCache()
 
         client.Encoding = System.Text.Encoding.UTF8
 
@@ -408,11 +407,9 @@ Partial Public Class Form1
         End Try
 
 
-        Dim pozI As Integer
-        pozI = valasz.IndexOf("SELECT")
         ' A "SELECT" at index 0 is logged as an error. Both branches return the reply unchanged,
         ' and only the log entry differs.
-        If pozI > 0 Then
+        If valasz.IndexOf("SELECT") > 0 Then
             QRPrint.Logolas(text:="HTML válasz: SUCCESS ")
             Return valasz
         Else
@@ -590,8 +587,7 @@ Partial Public Class Form1
         ServicePointManager.SecurityProtocol = SecurityProtocolType.Tls12
 
         ServicePointManager.ServerCertificateValidationCallback = New System.Net.Security.RemoteCertificateValidationCallback(AddressOf ValidateServerCertificate)
-        Dim cc As New CredentialCache()
-        client.Credentials = cc
+        client.Credentials = New CredentialCache()
 
 
         Dim reqparm As New Specialized.NameValueCollection

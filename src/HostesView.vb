@@ -1,10 +1,8 @@
 Public Class HostesView
     Private Sub HostesView_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Me.Location = My.Settings.HostesViewLocation
-        Dim IsOnScreenValue As Boolean
 
-        IsOnScreenValue = IsOnScreen(Me)
-        If IsOnScreenValue = False Then
+        If IsOnScreen(Me) = False Then
             Me.Location = New Point(10, 10)
         End If
 

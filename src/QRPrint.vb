@@ -230,8 +230,7 @@ Public Class QRPrint
 
         ServicePointManager.SecurityProtocol = SecurityProtocolType.Tls12 'SSL
         ServicePointManager.ServerCertificateValidationCallback = AddressOf ValidateCertificateCallback 'SSL
-        Dim myCredentialCache As CredentialCache = New CredentialCache
-        clt.Credentials = myCredentialCache
+        clt.Credentials = New CredentialCache
 
         ReqStart_time = DateAndTime.Now
         clt.Encoding = Encoding.UTF8
@@ -1645,7 +1644,6 @@ Public Class QRPrint
             Dim textwidth As Single = 0
             Dim textHeight As Single = 0
             Dim FontSize As Single = OrigFontSize
-            Dim detailText = sText
             Dim FontNew As New Font(New FontFamily(fontName), FontSize, FontStyle)
             stringFormat.Trimming = StringTrimming.None
             stringFormat.FormatFlags = 0
