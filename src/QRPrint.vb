@@ -1662,7 +1662,7 @@ Public Class QRPrint
                 stringFormat.Trimming = StringTrimming.None
                 stringFormat.FormatFlags = 0
 
-                Dim mesr = g.MeasureString(sText, FontNew, detailTextLayout.Size, stringFormat, linesFilled, charsFitted)
+                Dim mesr = g.MeasureString(sText, FontNew, detailTextLayout.Size, stringFormat, charsFitted, linesFilled)
                 textwidth = mesr.Width
                 textHeight = mesr.Height
 
